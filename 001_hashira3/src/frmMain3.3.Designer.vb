@@ -1,0 +1,54 @@
+Partial Class frmMain3
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Lbl_K_BetweenHashira As System.Windows.Forms.Label
+    Friend WithEvents Lbl_K_HasiraMoji As System.Windows.Forms.Label
+    Friend WithEvents TB_K_AddAfter As System.Windows.Forms.TextBox
+    Friend WithEvents TB_K_AddBefore As System.Windows.Forms.TextBox
+    Friend WithEvents GB_K_UseString As System.Windows.Forms.GroupBox
+    Friend WithEvents CB_K_UseHashira As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_K_AbstSE As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_K_AbstAll As System.Windows.Forms.CheckBox
+    Friend WithEvents RBtn_K_AbstE As System.Windows.Forms.RadioButton
+    Friend WithEvents RBtn_K_AbstS As System.Windows.Forms.RadioButton
+    Friend WithEvents RBtn_K_AbstSE As System.Windows.Forms.RadioButton
+    Friend WithEvents RBtn_K_AbstAll As System.Windows.Forms.RadioButton
+    Friend WithEvents GB_K_Pickup As System.Windows.Forms.GroupBox
+    Friend WithEvents Lbl_K_Pickup_Cyui As System.Windows.Forms.Label
+    Friend WithEvents Lbl_K_Pickup_Moji As System.Windows.Forms.Label
+    Friend WithEvents TB_K_Count As System.Windows.Forms.TextBox
+    Friend WithEvents Cmb_K_Range As System.Windows.Forms.ComboBox
+    Friend WithEvents Lbl_K_Pickup_Aida As System.Windows.Forms.Label
+    Friend WithEvents Lbl_K_Pickup_To As System.Windows.Forms.Label
+    Friend WithEvents TB_K_After As System.Windows.Forms.TextBox
+    Friend WithEvents TB_K_Before As System.Windows.Forms.TextBox
+    Friend WithEvents Lbl_K_AbstRow As System.Windows.Forms.Label
+    Friend WithEvents TB_K_Condition As System.Windows.Forms.TextBox
+    Friend WithEvents Cmb_K_AbstRow As System.Windows.Forms.ComboBox
+    Friend WithEvents GB_G_AddString As System.Windows.Forms.GroupBox
+    Friend WithEvents TB_G_BetweenHashira As System.Windows.Forms.TextBox
+    Friend WithEvents Lbl_G_BetweenHashira As System.Windows.Forms.Label
+    Friend WithEvents Lbl_G_HasiraMoji As System.Windows.Forms.Label
+    Friend WithEvents TB_G_AddAfter As System.Windows.Forms.TextBox
+    Friend WithEvents TB_G_AddBefore As System.Windows.Forms.TextBox
+    Friend WithEvents GB_G_UseString As System.Windows.Forms.GroupBox
+    Friend WithEvents CB_G_UseHashira As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_G_AbstSE As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_G_AbstAll As System.Windows.Forms.CheckBox
+    Friend WithEvents RBtn_G_AbstE As System.Windows.Forms.RadioButton
+    Friend WithEvents RBtn_G_AbstS As System.Windows.Forms.RadioButton
+    Friend WithEvents RBtn_G_AbstSE As System.Windows.Forms.RadioButton
+    Friend WithEvents RBtn_G_AbstAll As System.Windows.Forms.RadioButton
+    Friend WithEvents GB_G_Pickup As System.Windows.Forms.GroupBox
+    Friend WithEvents Lbl_G_Pickup_Cyui As System.Windows.Forms.Label
+    Friend WithEvents Lbl_G_Pickup_Moji As System.Windows.Forms.Label
+    Friend WithEvents TB_G_Count As System.Windows.Forms.TextBox
+    Friend WithEvents Cmb_G_Range As System.Windows.Forms.ComboBox
+    Friend WithEvents Lbl_G_Pickup_Aida As System.Windows.Forms.Label
+    Friend WithEvents Lbl_G_Pickup_To As System.Windows.Forms.Label
+    Friend WithEvents TB_G_After As System.Windows.Forms.TextBox
+    Friend WithEvents TB_G_Before As System.Windows.Forms.TextBox
+    Friend WithEvents Lbl_G_AbstRow As System.Windows.Forms.Label
+    Friend WithEvents TB_G_Condition As System.Windows.Forms.TextBox
+    Friend WithEvents Cmb_G_AbstRow As System.Windows.Forms.ComboBox
+End Class
