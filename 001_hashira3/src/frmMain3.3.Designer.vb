@@ -51,4 +51,28 @@ Partial Class frmMain3
     Friend WithEvents Lbl_G_AbstRow As System.Windows.Forms.Label
     Friend WithEvents TB_G_Condition As System.Windows.Forms.TextBox
     Friend WithEvents Cmb_G_AbstRow As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddInfoSetMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KankyoMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TB_KaishiNombre As System.Windows.Forms.TextBox
+    Friend WithEvents Lbl_KaishiNombre As System.Windows.Forms.Label
+    Friend WithEvents Lbl_MihirakiLine As System.Windows.Forms.Label
+    Friend WithEvents Btn_K_Preview As System.Windows.Forms.Button
+    Friend WithEvents Btn_G_Preview As System.Windows.Forms.Button
+    Friend WithEvents TB_Preview_KISU_Before As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Preview_KISU_After As System.Windows.Forms.TextBox
+    Friend WithEvents Lbl_K_PreviewH As System.Windows.Forms.Label
+    Friend WithEvents Lbl_K_Preview As System.Windows.Forms.Label
+    Friend WithEvents Btn_K_UseHashira As System.Windows.Forms.Button
+    Friend WithEvents TB_Preview_GUSU_Before As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Preview_GUSU_After As System.Windows.Forms.TextBox
+    Friend WithEvents Lbl_G_PreviewH As System.Windows.Forms.Label
+    Friend WithEvents Lbl_G_Preview As System.Windows.Forms.Label
+    Friend WithEvents Btn_G_UseHashira As System.Windows.Forms.Button
+    Friend WithEvents Btn_G_AddDeleteString As System.Windows.Forms.Button
+    Friend WithEvents CB_G_AddDeleteString As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_UseTable As System.Windows.Forms.CheckBox
+    Friend WithEvents Btn_Table As System.Windows.Forms.Button
 End Class

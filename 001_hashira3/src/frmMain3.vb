@@ -709,4 +709,9 @@ Partial Public Class frmMain3
 
     End Sub
 
+    Private Sub RBtn_AllPage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBtn_AllPage.CheckedChanged
+    End Sub
+
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    End Sub
 End Class

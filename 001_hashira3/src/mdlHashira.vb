@@ -15,6 +15,7 @@ Module mdlHashira
 	'//	定数定義
 	'//---------------------------------------------------------------
 	Public g_AppliTitle As String = "柱抽出ユーティリティ"
+	Public Const gc_Tab As String = vbTab '設定ファイルの項目区切り
 	''' <summary>
 	''' These settings are Public fields, not Const, so any code in the namespace can reassign them
 	''' at runtime.
@@ -42,7 +43,7 @@ Module mdlHashira
 	'一括処理ファイル取得時に追加されていくperlパラメータの配列
 	Public g_ParaFileList As New List(Of String)
 	'一括処理ファイル取得時に使用されたインプットファイルを格納する配列
-	Public g_UsedFileList As New List(Of String)
+	Public g_UsedFileList As New ArrayList
 
 	' "<C HSRAUTO>"と"<C /HSRAUTO>"の間を消去する
 	Public g_DeleteCommandStart As String = "<C HSRAUTO>"

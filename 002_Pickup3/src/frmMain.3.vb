@@ -345,4 +345,18 @@ Partial Public Class frmMain
 		keikoku = mdlProcess.F_compare()
 	End Sub
 
+    Sub ClearControl()
+    End Sub
+
+    Sub SetMenu()
+    End Sub
+
+    Sub LoadMyData()
+    End Sub
+
+    Sub F_ViewData(ByVal FileName As String)
+    End Sub
+
+    Private Sub SaveMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveMenu.Click
+    End Sub
 End Class

@@ -1622,7 +1622,7 @@ PerlChecked:
     End Function
 
     Public Function F_Hashira3ExecutePerl2(ByVal PerlPath As String, ByVal inFileName As String, ByVal outFileName As String,
-                                          ByVal ParaFileName As String, ByVal TableFileName As String, ByRef ErrMessage As String) As Boolean
+                                          ByVal ParaFileName As String, ByVal KisuTableFileName As String, ByVal GusuTableFileName As String, ByRef ErrMessage As String) As Boolean
         '       hashira3.pl
         '　　　 replace3.pl
         '　　　 sub.pl
@@ -1636,7 +1636,8 @@ PerlChecked:
         inFileName = F_GetDosShortPathName(inFileName)
         outFileName = F_GetDosShortPathName(outFileName)
         ParaFileName = F_GetDosShortPathName(ParaFileName)
-        TableFileName = F_GetDosShortPathName(TableFileName)
+        KisuTableFileName = F_GetDosShortPathName(KisuTableFileName)
+        GusuTableFileName = F_GetDosShortPathName(GusuTableFileName)
 
         argument = String.Concat(Chr(34), ParaFileName, Chr(34), " ", Chr(34), inFileName, Chr(34), " ", Chr(34), tmpFile, Chr(34))
 
@@ -1644,7 +1645,7 @@ PerlChecked:
             Return False
         End If
 
-        argument = String.Concat(Chr(34), ParaFileName, Chr(34), " ", Chr(34), tmpFile, Chr(34), " ", Chr(34), outFileName, Chr(34), " ", Chr(34), TableFileName, Chr(34))
+        argument = String.Concat(Chr(34), ParaFileName, Chr(34), " ", Chr(34), tmpFile, Chr(34), " ", Chr(34), outFileName, Chr(34), " ", Chr(34), KisuTableFileName, Chr(34), " ", Chr(34), GusuTableFileName, Chr(34))
 
         If F_ExecutePerl(PerlPath, Application.StartupPath & "\replace3.pl", argument, ErrMessage) = False Then
             Return False

@@ -1,0 +1,3 @@
+Public Class frmBefReplace
+    Inherits System.Windows.Forms.Form
+End Class

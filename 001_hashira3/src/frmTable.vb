@@ -1,0 +1,3 @@
+Public Class frmTable
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,7 @@
+Option Explicit On
+
+Module mdlProcess
+    Public Function F_compare() As String
+        Return ""
+    End Function
+End Module
