@@ -1,6 +1,13 @@
 Partial Public Class frmMain3
     Inherits System.Windows.Forms.Form
 
+    '保存前または呼び出し元のデータ(F_compare3)
+    Dim keikoku As String
+    '使用中ファイル名
+    Dim uwagaki As String = ""
+    'F_LoadMyData中(フォーム作成中を含む)は奇数→偶数のコピーなどを行わない
+    Dim l_Loading As Boolean = True
+
     ''' <summary>
     ''' The odd-page button shares the all-pages handler.
     ''' </summary>
@@ -97,8 +104,9 @@ Partial Public Class frmMain3
     Private Sub F_CopyKisuToGusu()
 
         ' Copying is skipped unless the same-settings box is both checked and enabled. A disabled
-        ' but still checked box does not copy.
-        If CB_SameSetteiPage.Checked = False Or CB_SameSetteiPage.Enabled = False Then
+        ' but still checked box does not copy. Nor does it while F_LoadMyData fills the form, whose
+        ' F_SaveMyData3 below would write the half-loaded form back into g_HashiraDataMain.
+        If l_Loading = True Or CB_SameSetteiPage.Checked = False Or CB_SameSetteiPage.Enabled = False Then
             Exit Sub
         End If
 
@@ -181,6 +189,80 @@ Partial Public Class frmMain3
 
     End Sub
 
+    Private Sub RBtn_K_AbstSE_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBtn_K_AbstSE.CheckedChanged
+        RBtn_K_AbstAll_CheckedChanged(sender, e)
+    End Sub
+
+    Private Sub Cmb_K_AbstRow_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_K_AbstRow.SelectedIndexChanged
+
+        ' The odd-page counterpart of Cmb_G_AbstRow_SelectedIndexChanged.
+        Select Case Cmb_K_AbstRow.SelectedIndex
+
+            Case 0
+                TB_K_Condition.Enabled = True
+                Lbl_K_AbstRow.Text = "で始まる行の"
+            Case 1
+                TB_K_Condition.Enabled = True
+                Lbl_K_AbstRow.Text = "で終わる行の"
+            Case 2
+                TB_K_Condition.Enabled = True
+                Lbl_K_AbstRow.Text = "を含む行の"
+            Case 3
+                TB_K_Condition.Enabled = False
+                Lbl_K_AbstRow.Text = ""
+        End Select
+
+    End Sub
+
+    Private Sub Cmb_K_Range_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_K_Range.SelectedIndexChanged
+
+        ' The odd-page counterpart of Cmb_G_Range_SelectedIndexChanged.
+        Select Case Cmb_K_Range.SelectedIndex
+
+            Case 0
+                TB_K_Count.Enabled = False
+            Case 1, 2
+                TB_K_Count.Enabled = True
+        End Select
+
+    End Sub
+
+    Private Sub TB_K_Count_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TB_K_Count.KeyPress
+
+        ' Same rules as TB_G_Count_KeyPress; the rule itself is in F_NumKeyOnly.
+        If F_NumKeyOnly(e) = False Then
+            MessageBox.Show("数字以外は入力できません。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' The key rule of the count boxes: Enter passes, digits and backspace are taken, and any other
+    ''' key is refused by setting e.Handled. Returns False for a refused key, which the caller reports.
+    ''' </summary>
+    Function F_NumKeyOnly(ByVal e As System.Windows.Forms.KeyPressEventArgs) As Boolean
+
+        If e.KeyChar = vbCr Then
+            Return True
+        End If
+
+        '0〜9と、バックスペースキー以外の時はイベントをキャンセルする
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> vbBack Then
+            e.Handled = True
+            Return False
+        End If
+        Return True
+
+    End Function
+
+    ''' <summary>
+    ''' While same-settings applies, every odd-page edit is copied to the even page (F_CopyKisuToGusu
+    ''' does nothing otherwise), so a run and a save see equal sides.
+    ''' </summary>
+    Private Sub Kisu_SetteiChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_K_AbstRow.SelectedIndexChanged, TB_K_Condition.TextChanged, TB_K_Before.TextChanged, TB_K_After.TextChanged, Cmb_K_Range.SelectedIndexChanged, TB_K_Count.TextChanged, RBtn_K_AbstAll.CheckedChanged, CB_K_AbstAll.CheckedChanged, RBtn_K_AbstSE.CheckedChanged, CB_K_AbstSE.CheckedChanged, RBtn_K_AbstS.CheckedChanged, RBtn_K_AbstE.CheckedChanged, CB_K_UseHashira.CheckedChanged, TB_K_AddBefore.TextChanged, TB_K_AddAfter.TextChanged, TB_K_BetweenHashira.TextChanged
+        F_CopyKisuToGusu()
+    End Sub
+
     Sub F_SaveMyData3()
 
         'ファイル関連
@@ -250,6 +332,7 @@ Partial Public Class frmMain3
         '
         'hashira3Iniファイルからg_HashiraDataMainデータが更新される毎に
         '呼び出して実行する
+        l_Loading = True
 
         'ファイル関連
         TB_InFile.Text = g_HashiraDataMain.HSR_InFile
@@ -320,6 +403,7 @@ Partial Public Class frmMain3
 
         '表組み関連
         CB_UseTable.Checked = g_HashiraDataMain.HSR_TableCheck
+        l_Loading = False
 
         'プレビューの設定
         F_SetPreviewAll()
@@ -346,7 +430,7 @@ Partial Public Class frmMain3
 
     End Sub
 
-    Private Sub TB_KaishiNombre_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TB_KaishiNombre_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TB_KaishiNombre.KeyPress
 
         ' This follows the same rules as TB_G_Count_KeyPress: Enter passes, and only digits and
         ' backspace are accepted.
@@ -364,7 +448,7 @@ Partial Public Class frmMain3
         End If
     End Sub
 
-    Private Sub KankyoMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub KankyoMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles KankyoMenu.Click
 
         Dim frmKankyoD As New frmKankyo
         frmKankyoD.ShowDialog()
@@ -374,7 +458,7 @@ Partial Public Class frmMain3
 
     End Sub
 
-    Private Sub CB_K_UseTable_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CB_K_UseTable_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CB_UseTable.CheckedChanged
 
         ' The table button is usable only while CB_UseTable is checked.
         If CB_UseTable.Checked = False Then
@@ -385,7 +469,7 @@ Partial Public Class frmMain3
 
     End Sub
 
-    Private Sub Btn_Table_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Btn_Table_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Table.Click
 
         Dim frmTableD As New frmTable
 
@@ -422,7 +506,7 @@ Partial Public Class frmMain3
 
     End Sub
 
-    Private Sub Btn_G_UseHashira_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Btn_G_UseHashira_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_G_UseHashira.Click
 
         Dim frmUseHashiraD As New frmUseHashira        'frmUseHashiraフォームタイプの変数宣言
 
@@ -437,7 +521,7 @@ Partial Public Class frmMain3
 
     End Sub
 
-    Private Sub Btn_K_UseHashira_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Btn_K_UseHashira_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_K_UseHashira.Click
 
         Dim frmUseHashiraD As New frmUseHashira        'frmUseHashiraフォームタイプの変数宣言
 
@@ -449,6 +533,9 @@ Partial Public Class frmMain3
 
         'ダイアログボックスのリソースを破棄
         frmUseHashiraD.Dispose()
+
+        '同じ設定の時は偶数ページにも反映する
+        F_CopyKisuToGusu()
 
     End Sub
 
@@ -500,7 +587,7 @@ Partial Public Class frmMain3
 
     End Sub
 
-    Private Sub AddInfoSetMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AddInfoSetMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddInfoSetMenu.Click
 
         ' The form is saved into g_HashiraDataMain before the dialog opens. The preview is rebuilt
         ' afterwards because F_SetPreviewAll reads HSR_AddHashiraString and HSR_BefTableValue from
@@ -710,8 +797,299 @@ Partial Public Class frmMain3
     End Sub
 
     Private Sub RBtn_AllPage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBtn_AllPage.CheckedChanged
+
+        ' The same-settings box applies only to all pages. A page side that is not chosen cannot be
+        ' edited, nor can the even side while it follows the odd side.
+        CB_SameSetteiPage.Enabled = RBtn_AllPage.Checked
+        TP_Kisu.Enabled = Not RBtn_GPage.Checked
+        TP_Gusu.Enabled = Not RBtn_KPage.Checked And Not (CB_SameSetteiPage.Checked And CB_SameSetteiPage.Enabled)
+
+        ' While the designer builds the form or F_LoadMyData fills it, F_LoadMyData does the rest.
+        If l_Loading = True Then
+            Exit Sub
+        End If
+
+        ' The tab follows the page choice as F_LoadMyData selects it.
+        If RBtn_AllPage.Checked = True Or RBtn_KPage.Checked = True Then
+            TabC_Settei.SelectTab(0)
+        Else
+            TabC_Settei.SelectTab(1)
+        End If
+
+        '同じ設定の時は奇数ページの設定を偶数ページにコピー
+        F_CopyKisuToGusu()
+
+        'プレビューの設定
+        F_SetPreviewAll()
+
     End Sub
 
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+
+        ' The designer's anchoring lets the boxes beside the "と" and "【柱文字】" labels run over the
+        ' label (the add-string pair stretches when widened); each pair is put back on either side.
+        F_LayoutRow(TB_K_Before, Lbl_K_Pickup_To, TB_K_After, Lbl_K_Pickup_Aida.Left)
+        F_LayoutRow(TB_G_Before, Lbl_G_Pickup_To, TB_G_After, Lbl_G_Pickup_Aida.Left)
+        F_LayoutRow(TB_K_AddBefore, Lbl_K_HasiraMoji, TB_K_AddAfter, TB_K_BetweenHashira.Right)
+        F_LayoutRow(TB_G_AddBefore, Lbl_G_HasiraMoji, TB_G_AddAfter, TB_G_BetweenHashira.Right)
+
+    End Sub
+
+    Private Sub F_LayoutRow(ByVal LeftBox As Control, ByVal Lbl As Control, ByVal RightBox As Control, ByVal RightEnd As Integer)
+        LeftBox.Width = Lbl.Left - 6 - LeftBox.Left
+        RightBox.SetBounds(Lbl.Right + 6, RightBox.Top, RightEnd - 6 - Lbl.Right - 6, RightBox.Height)
+    End Sub
+
+    Private Sub frmMain3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        'Perlのパスを取得
+        F_GetJPerlPath(g_PerlPath)
+
+        '使用したファイルの一覧（新しいものが後ろ）
+        g_UsedFileList.Clear()
+        If My.Settings.UseFile5 <> "" Then g_UsedFileList.Add(My.Settings.UseFile5)
+        If My.Settings.UseFile4 <> "" Then g_UsedFileList.Add(My.Settings.UseFile4)
+        If My.Settings.UseFile3 <> "" Then g_UsedFileList.Add(My.Settings.UseFile3)
+        If My.Settings.UseFile2 <> "" Then g_UsedFileList.Add(My.Settings.UseFile2)
+        If My.Settings.UseFile1 <> "" Then g_UsedFileList.Add(My.Settings.UseFile1)
+        SetMenu()
+
+        frmMain_Resize(sender, e)
+
+        '新規の設定で開始
+        F_NewFile()
+
+    End Sub
+
+    Private Sub NewMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewMenu.Click, NewToolStrip.Click
+
+        If F_CheckSave(sender, e) = False Then
+            Exit Sub
+        End If
+        F_NewFile()
+
+    End Sub
+
+    Private Sub OpenMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenMenu.Click, OpenToolStrip.Click
+
+        If F_CheckSave(sender, e) = False Then
+            Exit Sub
+        End If
+
+        With OpenFileDialog1
+            .FileName = ""
+            .Title = "柱抽出設定ファイルを開く"
+            .Filter = "柱抽出設定ファイル(*." & g_Extension & ")|*." & g_Extension
+            If .ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                Exit Sub
+            End If
+            If F_OpenFile(.FileName) = False Then
+                MessageBox.Show(c_NotHsrMessage, g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+        End With
+
+    End Sub
+
+    Private Sub SaveMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveMenu.Click, SaveToolStrip.Click
+
+        '使用中のファイルがない時は名前を付けて保存
+        If uwagaki = "" Then
+            SaveAsMenu_Click(sender, e)
+        Else
+            F_SaveFile(uwagaki)
+        End If
+
+    End Sub
+
+    Private Sub SaveAsMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveAsMenu.Click
+
+        With SaveFileDialog1
+            .FileName = ""
+            .Title = "柱抽出設定ファイルを保存"
+            .Filter = "柱抽出設定ファイル(*." & g_Extension & ")|*." & g_Extension
+            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                F_SaveFile(.FileName)
+            End If
+        End With
+
+    End Sub
+
+    Private Sub UsedFileMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UsedFileMenu1.Click, UsedFileMenu2.Click, UsedFileMenu3.Click, UsedFileMenu4.Click, UsedFileMenu5.Click
+
+        Dim No As Integer = Array.IndexOf(New ToolStripMenuItem() {UsedFileMenu1, UsedFileMenu2, UsedFileMenu3, UsedFileMenu4, UsedFileMenu5}, sender) + 1
+        Dim Message As String
+
+        If F_CheckSave(sender, e) = False Then
+            Exit Sub
+        End If
+        Message = F_OpenUsedFile(No)
+        If Message <> "" Then
+            MessageBox.Show(Message, g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
+
+    End Sub
+
+    Private Sub QuitItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuitItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub frmMain3_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        '保存されていない設定内容がある時は確認し、キャンセルされたら閉じない
+        If F_CheckSave(sender, e) = False Then
+            e.Cancel = True
+        End If
+
+    End Sub
+
+    Const c_NotHsrMessage As String = "指定したファイルは柱抽出設定ファイルではないため、開けません。" & vbCrLf & "柱抽出ユーティリティで作成したhsrファイルを指定してください。"
+
+    ''' <summary>
+    ''' True when the form holds settings that differ from the baseline keikoku (taken at start, new,
+    ''' open and save). F_SaveMyData3 first writes the form into g_HashiraDataMain for F_compare3.
+    ''' </summary>
+    Function F_Mihozon() As Boolean
+        F_SaveMyData3()
+        Return keikoku <> F_compare3()
+    End Function
+
+    ''' <summary>
+    ''' Asks about unsaved edits before they are lost: Yes saves as SaveMenu does, No goes on, Cancel
+    ''' stops. Returns False when the caller must stop, including a Yes whose save did not happen.
+    ''' </summary>
+    Function F_CheckSave(ByVal sender As Object, ByVal e As System.EventArgs) As Boolean
+
+        If F_Mihozon() = False Then
+            Return True
+        End If
+
+        Dim msg As DialogResult = MessageBox.Show("保存されていない設定内容があります。" & vbCrLf & "上書き保存しますか？", g_AppliTitle, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+        If msg = Windows.Forms.DialogResult.Yes Then
+            SaveMenu_Click(sender, e)
+            Return F_Mihozon() = False
+        End If
+        Return msg = Windows.Forms.DialogResult.No
+
+    End Function
+
+    ''' <summary>
+    ''' New settings without asking: the defaults in g_HashiraDataMain and on the form, no file in
+    ''' use, and the baseline taken.
+    ''' </summary>
+    Sub F_NewFile()
+
+        F_ClearGlobalData(g_HashiraDataMain)
+        F_LoadMyData()
+        uwagaki = ""
+        F_SetTitle(Me, g_AppliTitle, "新規.hsr")
+        F_SaveMyData3()
+        keikoku = F_compare3()
+
+    End Sub
+
+    ''' <summary>
+    ''' Opens a .hsr. It is read into a copy, so a file that does not load returns False and leaves
+    ''' g_HashiraDataMain and the form as they were. With the open-version option on, a file of
+    ''' another version is reported. Then the form, title, recent files and baseline follow.
+    ''' </summary>
+    Function F_OpenFile(ByVal FileName As String) As Boolean
+
+        Dim HashiraData As New T_PARAData
+        Dim FileVersion As String = ""
+        Dim MessageView As Boolean = False
+
+        If F_GetHSRFileVersion(FileName, FileVersion, MessageView) = False OrElse F_HsrLoadPara3(FileName, HashiraData) = False Then
+            Return False
+        End If
+        If g_Kankyo_OpenFileVerCheckView = True And MessageView = True Then
+            MessageBox.Show("設定ファイルのバージョンが異なります。" & vbCrLf & "設定ファイル：Version " & FileVersion & vbCrLf & g_AppliTitle & "：Version " & g_HSRSaveVersion, g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+
+        g_HashiraDataMain = HashiraData
+        F_LoadMyData()
+        F_SetUseFile(FileName)
+        F_SaveMyData3()
+        keikoku = F_compare3()
+        Return True
+
+    End Function
+
+    ''' <summary>
+    ''' Saves the form's settings to FileName. With the save-version option on, overwriting a file of
+    ''' another version is asked first, and No returns False. A failed write is reported.
+    ''' </summary>
+    Function F_SaveFile(ByVal FileName As String) As Boolean
+
+        Dim FileVersion As String = ""
+        Dim MessageView As Boolean = False
+
+        If g_Kankyo_SaveFileVerCheckView = True AndAlso F_GetHSRFileVersion(FileName, FileVersion, MessageView) = True AndAlso MessageView = True Then
+            If MessageBox.Show("上書きする設定ファイルのバージョンが異なります。" & vbCrLf & "設定ファイル：Version " & FileVersion & vbCrLf & g_AppliTitle & "：Version " & g_HSRSaveVersion & vbCrLf & "上書き保存しますか？", g_AppliTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                Return False
+            End If
+        End If
+
+        F_SaveMyData3()
+        If F_HsrSavePara3(FileName, 0, g_HashiraDataMain) = False Then
+            MessageBox.Show("設定ファイルを保存できませんでした。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        F_SetUseFile(FileName)
+        keikoku = F_compare3()
+        Return True
+
+    End Function
+
+    ''' <summary>
+    ''' Opens recent file No (1 is the newest, My.Settings.UseFileN) as Open does. A file that no
+    ''' longer exists is dropped from the list. Returns the message for the user, "" when it opened.
+    ''' </summary>
+    Function F_OpenUsedFile(ByVal No As Integer) As String
+
+        Dim FileName As String = My.Settings("UseFile" & No)
+
+        If F_ExistFile(FileName, True) = False Then
+            g_UsedFileList.Remove(FileName)
+            SetMenu()
+            Return F_GetFileName(FileName) & "が見つかりません。" & vbCrLf & "ファイル名の変更、移動、または削除された可能性があります。"
+        End If
+        If F_OpenFile(FileName) = False Then
+            Return c_NotHsrMessage
+        End If
+        Return ""
+
+    End Function
+
+    '使用中ファイルの設定（タイトル、使用したファイルの一覧とメニュー）
+    Private Sub F_SetUseFile(ByVal FileName As String)
+
+        uwagaki = FileName
+        F_SetTitle(Me, g_AppliTitle, FileName)
+        F_UsedFile(FileName, g_UsedFileList)
+        SetMenu()
+
+    End Sub
+
+    ''' <summary>
+    ''' Shows g_UsedFileList (newest last) as UsedFileMenu1..5, newest first, and keeps it in
+    ''' My.Settings.UseFile1..5. Items without a file are hidden, and the separator below them too
+    ''' when there is none.
+    ''' </summary>
+    Sub SetMenu()
+
+        Dim Menus() As ToolStripMenuItem = {UsedFileMenu1, UsedFileMenu2, UsedFileMenu3, UsedFileMenu4, UsedFileMenu5}
+        Dim i As Integer
+
+        For i = 0 To 4
+            If i < g_UsedFileList.Count Then
+                Menus(i).Text = g_UsedFileList(g_UsedFileList.Count - 1 - i)
+            Else
+                Menus(i).Text = ""
+            End If
+            Menus(i).Visible = (Menus(i).Text <> "")
+            My.Settings("UseFile" & (i + 1)) = Menus(i).Text
+        Next i
+        ToolStripSeparator4.Visible = (g_UsedFileList.Count > 0)
+
     End Sub
 End Class

@@ -173,4 +173,53 @@ Partial Public Class frmMain
         SetMenu()
         keikoku = F_compare()
     End Sub
+
+    Private Sub NewToolStrip_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewToolStrip.Click
+        Call NewMenu_Click(sender, e)
+    End Sub
+
+    Private Sub OpenToolStrip_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenToolStrip.Click
+        Call OpenMenu_Click(sender, e)
+    End Sub
+
+    Private Sub SaveAsMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveAsMenu.Click
+        With SaveFileDialog1
+            .FileName = ""
+            .Title = "標準抽出設定ファイルを保存"
+            .Filter = "標準抽出設定ファイル(*.bat)|*.bat"
+            ' On cancel uwagaki is left as it was, so callers that need a saved file still find "".
+            If .ShowDialog() = Windows.Forms.DialogResult.OK Then F_SaveData(.FileName)
+        End With
+    End Sub
+
+    Private Sub QuiteMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuiteMenu.Click
+        ' Close (not End) so that My.Settings, with the used-file list, is saved on exit.
+        Me.Close()
+    End Sub
+
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If keikoku <> F_compare() Then
+            Dim msg As DialogResult = MessageBox.Show("保存されていない設定内容があります。" & vbCrLf & "上書き保存しますか？", g_AppliTitle, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+            If msg = Windows.Forms.DialogResult.Yes Then
+                '「はい」がクリックされたとき
+                SaveMenu_Click(sender, e)
+                If uwagaki = "" Then e.Cancel = True
+            ElseIf msg = Windows.Forms.DialogResult.Cancel Then
+                '「キャンセル」がクリックされたとき
+                e.Cancel = True
+            End If
+        End If
+    End Sub
+
+    Private Sub UserGuideMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UserGuideMenu.Click
+        If F_OpenTextEditor(Application.StartupPath & "\UsersGuide.txt") = False Then
+            MessageBox.Show("ユーザーズガイドを開けませんでした。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+    End Sub
+
+    Private Sub VersionMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles VersionMenu.Click
+        Dim frmVersionD As New frmVersion
+        frmVersionD.ShowDialog()
+        frmVersionD.Dispose()
+    End Sub
 End Class

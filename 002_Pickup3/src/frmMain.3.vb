@@ -345,18 +345,67 @@ Partial Public Class frmMain
 		keikoku = mdlProcess.F_compare()
 	End Sub
 
-    Sub ClearControl()
-    End Sub
+	''設定内容を既定値（My.Settings の既定値）に戻す。使用中ファイル一覧はそのまま
+	Sub ClearControl()
+		For Each page As TabPage In TabControl.TabPages
+			For Each ctl As Control In page.Controls
+				If TypeOf ctl Is TextBox OrElse TypeOf ctl Is CheckBox OrElse TypeOf ctl Is RadioButton Then
+					mdlLoadSave.F_SetValue(ctl, My.Settings.Properties(ctl.DataBindings(0).BindingMemberInfo.BindingField).DefaultValue)
+				End If
+			Next
+		Next
+		TabControl.SelectedIndex = 0
+		Text_String.Enabled = RadioBtn_String.Checked
+		Me.Text = g_AppliTitle & " - [新規.bat]"
+	End Sub
 
-    Sub SetMenu()
-    End Sub
+	''使用中ファイルメニューの表示（新しい順、UsedFile1 が g_UsedFileList の最後）
+	Sub SetMenu()
+		Dim Items() As ToolStripMenuItem = {UsedFile1, UsedFile2, UsedFile3, UsedFile4, UsedFile5}
+		For ii As Integer = 0 To 4
+			If ii < g_UsedFileList.Count Then
+				Items(ii).Text = g_UsedFileList(g_UsedFileList.Count - 1 - ii)
+			Else
+				Items(ii).Text = ""
+			End If
+			Items(ii).Visible = (Items(ii).Text <> "")
+			My.Settings("UseFile" & (ii + 1)) = Items(ii).Text
+		Next
+		ToolStripSeparator4.Visible = (g_UsedFileList.Count > 0)
+	End Sub
 
-    Sub LoadMyData()
-    End Sub
+	''読み込んだ設定に合わせて画面を整える（クリックイベントは起きないため）
+	Sub LoadMyData()
+		Text_String.Enabled = RadioBtn_String.Checked
+	End Sub
 
-    Sub F_ViewData(ByVal FileName As String)
-    End Sub
+	''タイトルに使用中ファイル名を表示
+	Sub F_ViewData(ByVal FileName As String)
+		Me.Text = g_AppliTitle & " - [" & F_GetFileName(FileName) & "]"
+	End Sub
 
-    Private Sub SaveMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveMenu.Click
-    End Sub
+	''上書き保存（使用中ファイルがなければ名前を付けて保存）
+	Private Sub SaveMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveMenu.Click, SaveToolStrip.Click
+		If uwagaki = "" Then
+			SaveAsMenu_Click(sender, e)
+		Else
+			F_SaveData(uwagaki)
+		End If
+	End Sub
+
+	''設定ファイルに保存し、使用中ファイル名・タイトル・使用中ファイル一覧・比較用データを更新
+	Private Sub F_SaveData(ByVal FileName As String)
+		If mdlLoadSave.F_SaveBat(TabControl, FileName) = False Then
+			MessageBox.Show(F_GetFileName(FileName) & "を保存できませんでした。", _
+							g_AppliTitle, _
+							MessageBoxButtons.OK, _
+							MessageBoxIcon.Exclamation)
+			Exit Sub
+		End If
+		uwagaki = FileName
+		F_ViewData(FileName)
+		F_UsedFile(FileName, g_UsedFileList)
+		SetMenu()
+		keikoku = mdlProcess.F_compare()
+	End Sub
 End Class
