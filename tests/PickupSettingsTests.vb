@@ -16,9 +16,11 @@ Public Class PickupSettingsTests
         GetType(frmMain).GetField("keikoku", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, mdlProcess.F_compare())
     End Sub
 
-    ' Every control on the three tabs away from its default, and the third tab shown.
+    ' Every control on the three tabs away from its default, each tab shown while it is edited as a
+    ' user would, and the third tab shown.
     Private Sub EditAll()
         For Each page As TabPage In f.TabControl.TabPages
+            f.TabControl.SelectedTab = page
             For Each c As Control In page.Controls
                 If TypeOf c Is TextBox Then c.Text = "C:\作業 " & c.Name & "\〃.txt"
                 If TypeOf c Is CheckBox Then CType(c, CheckBox).Checked = Not CType(c, CheckBox).Checked

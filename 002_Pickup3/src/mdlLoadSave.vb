@@ -77,9 +77,13 @@ Module mdlLoadSave
     ''' テキストボックスには文字列を、チェックボックス・ラジオボタンには True/False を入れる。
     ''' </summary>
     Public Sub F_SetValue(ByVal ctl As Object, ByVal Value As String)
+        'バインドされた My.Settings にも入れる（未表示のタブのコントロールは、表示されたときに My.Settings の値になるため）
+        Dim sName As String = ctl.DataBindings(0).BindingMemberInfo.BindingField
         If TypeOf ctl Is TextBox Then
+            My.Settings(sName) = Value
             ctl.Text = Value
         Else
+            My.Settings(sName) = CBool(Value)
             ctl.Checked = CBool(Value)
         End If
     End Sub
