@@ -52,6 +52,17 @@ Public Class HashiraRunTests
         Assert.Equal(Expected("第1部　序", "方法", "第2部　結果"), File.ReadAllText(OutFile))
     End Sub
 
+    ' An input that is not ANSI is converted for the scripts and its output converted back to Unicode.
+    <Fact>
+    Public Sub UnicodeInputGivesUnicodeOutput()
+        Dim f = RunForm()
+        File.WriteAllText(InFile, Input, System.Text.Encoding.Unicode)
+        Dim msg = "", report = ""
+        Assert.True(f.F_DoHashira(msg, report), msg)
+        Assert.Equal(New Byte() {&HFF, &HFE}, File.ReadAllBytes(OutFile).Take(2).ToArray())
+        Assert.Equal(Expected("第1章　序", "方法", "第2章　結果"), File.ReadAllText(OutFile, System.Text.Encoding.Unicode))
+    End Sub
+
     <Fact>
     Public Sub MissingInputIsRefused()
         Dim f = RunForm()
@@ -62,7 +73,8 @@ Public Class HashiraRunTests
         Assert.False(File.Exists(OutFile))
     End Sub
 
-    ' hashira3.exe /AUTO as a process: a saved .hsr converts and exits 0; a missing .hsr exits 1 with the error in the log.
+    ' hashira3.exe /AUTO as a process: a saved .hsr converts and exits 0; a missing .hsr, or options out of
+    ' their order, exit 1 with the error in the log.
     <Fact>
     Public Sub AutoRunsHsrAndFailsOnMissingHsr()
         Dim f = RunForm()
@@ -75,6 +87,8 @@ Public Class HashiraRunTests
         Assert.Equal(Expected("第1章　序", "方法", "第2章　結果"), File.ReadAllText(OutFile))
         Assert.Equal(1, RunAuto("""" & Path.Combine(Dir, "none.hsr") & """"))
         Assert.Contains("▲エラー" & vbTab & "指定されているパラメータファイルが存在しません。", File.ReadAllText(log))
+        Assert.Equal(1, RunAuto("""" & hsr & """ ""/L:" & Path.Combine(Dir, "l.log") & """ ""/O:" & OutFile & """"))
+        Assert.Contains("▲エラー" & vbTab & "指定されている引数の書式が正しくありません。", File.ReadAllText(log))
     End Sub
 
     Private Shared Function RunAuto(ByVal args As String) As Integer
