@@ -95,6 +95,16 @@ Public Class PickupRunTests
         Dim err As String = ""
         Assert.True(f.F_PickUp3Exe(err), err)
         Assert.Equal({"<商品><C GOU1>A<C /GOU1>一二", "<商品><C GOU1>B<C /GOU1>三"}, Lines("out.txt"))
+
+        ' A document (.mcd) gives the style part it holds; merged lines kept as comment lines. A document
+        ' without a style part is refused.
+        f.Text_KomaKanri.Text = Put("k.mcd", "<doc><style>[KOMA 商品]</style></doc>")
+        f.RadioBtn_Comment.Checked = True
+        Assert.True(f.F_PickUp3Exe(err), err)
+        Assert.Equal({"<商品><C GOU1>A<C /GOU1>一二", "#<商品><C GOU1>A<C /GOU1>二", "<商品><C GOU1>B<C /GOU1>三"}, Lines("out.txt"))
+        f.Text_KomaKanri.Text = Put("n.mcd", "<doc></doc>")
+        Assert.False(f.F_PickUp3Exe(err))
+        Assert.Equal("MC-B2ファイルからスタイルファイルを取得できませんでした。", err)
     End Sub
 
     <Fact>
