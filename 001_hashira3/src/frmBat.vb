@@ -149,19 +149,16 @@ Public Class frmBat
         Return ErrFile
     End Function
 
-    '設定ファイルを１つ読み込み、チェックして変換する（DoMenuと同じ変換テーブルの渡し方）
+    '設定ファイルを１つ読み込み、実行と同じようにチェックして変換する
     Private Function F_BatHashiraExe(ByVal ParaFile As String, ByRef ErrMessage As String) As Boolean
         Dim HashiraData As New T_PARAData
         Dim TempTableCheck As String = ""
 
         ErrMessage = "柱抽出ユーティリティの設定ファイルが読込めませんでした。"
         If F_HsrLoadPara3(ParaFile, HashiraData) = False Then Return False
-        If F_CheckErrHashiraFile(HashiraData, ErrMessage, TempTableCheck) = False Then Return False
-        ErrMessage = "柱抽出処理に失敗しました。"
-        If HashiraData.HSR_TableCheck Then
-            Return F_HashiraExe3(HashiraData.HSR_KisuPara.P_TB_UseTable, HashiraData.HSR_GusuPara.P_TB_UseTable, HashiraData)
-        End If
-        Return F_HashiraExe3("", "", HashiraData)
+        If F_HashiraRun(HashiraData, ErrMessage, TempTableCheck) = True Then Return True
+        If ErrMessage = "" Then ErrMessage = "柱抽出処理に失敗しました。"
+        Return False
     End Function
 
     Private Sub Btn_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Close.Click

@@ -103,43 +103,17 @@ Public Class frmBefReplace
 
     '--------------------------------------------------------------------------------
     'Function name	: F_ErrCheckValue
-    'Description	: エラーチェック（F_CheckErrHashiraFileの前処理のチェックと同じ）
+    'Description	: エラーチェック（F_CheckErrHashiraFileと同じ前処理のチェック）
     'Parameter	    : ErrMessage    [I/O]   String  : エラー文字列
     '                   Function          [OUT]   Boolean : チェック結果
     '-------------------------------------------------------------------------------
     Public Function F_ErrCheckValue(ByRef ErrMessage As String) As Boolean
-        Dim BefTableValue As T_BefReplace = F_GetBefTableValue()
+        Dim HashiraData As T_PARAData = g_HashiraDataMain
 
+        HashiraData.HSR_BefTableValue = F_GetBefTableValue()
         ErrMessage = ""
-        If BefTableValue.P_CB_BeforeReplace = False Then Return True
-
-        If BefTableValue.P_CB_BefRepBetweenDelete = False And BefTableValue.P_CB_BefRepUseTable = False Then
-            ErrMessage = "入力ファイルの前処理で実行する処理が選択されていないため、実行できません。"
-            Return False
-        End If
-        If BefTableValue.P_CB_BefRepBetweenDelete = True Then
-            If BefTableValue.P_TB_BefRepStartChara1 = "" And BefTableValue.P_TB_BefRepEndChara1 = "" And _
-                    BefTableValue.P_TB_BefRepStartChara2 = "" And BefTableValue.P_TB_BefRepEndChara2 = "" Then
-                ErrMessage = "削除文字列範囲の先頭文字と末尾文字が１組以上指定されていないため、実行できません。"
-                Return False
-            End If
-            If (BefTableValue.P_TB_BefRepStartChara1 = "") <> (BefTableValue.P_TB_BefRepEndChara1 = "") Then
-                ErrMessage = "奇数ページの削除文字列範囲の先頭文字と末尾文字が両方指定されていないため、実行できません。"
-                Return False
-            End If
-            If (BefTableValue.P_TB_BefRepStartChara2 = "") <> (BefTableValue.P_TB_BefRepEndChara2 = "") Then
-                ErrMessage = "偶数ページの削除文字列範囲の先頭文字と末尾文字が両方指定されていないため、実行できません。"
-                Return False
-            End If
-        End If
-        If BefTableValue.P_CB_BefRepUseTable = True Then
-            If F_ExistFile(BefTableValue.P_TB_BefRepUseTableName, True) = False Then
-                ErrMessage = "入力ファイルの前処理で指定されている変換テーブルが存在しないため、実行できません。"
-                Return False
-            End If
-        End If
-
-        Return True
+        If HashiraData.HSR_BefTableValue.P_CB_BeforeReplace = False Then Return True
+        Return F_CheckErrBefReplace(HashiraData, ErrMessage)
     End Function
 
     '--------------------------------------------------------------------------------

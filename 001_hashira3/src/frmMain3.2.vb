@@ -99,16 +99,7 @@ Partial Public Class frmMain3
     '画面の設定を取り込んで実行する（メッセージは表示しない）
     Function F_DoHashira(ByRef ErrMessage As String, ByRef TempTableCheck As String) As Boolean
         Call F_SaveMyData3()
-        Return F_HashiraRun(ErrMessage, TempTableCheck)
-    End Function
-
-    'g_HashiraDataMainの設定をチェックして柱抽出を行う（画面を使わないため起動処理の/AUTOからも呼ぶ）
-    Shared Function F_HashiraRun(ByRef ErrMessage As String, ByRef TempTableCheck As String) As Boolean
-        If F_CheckErrHashiraFile(g_HashiraDataMain, ErrMessage, TempTableCheck) = False Then Return False
-        If g_HashiraDataMain.HSR_TableCheck Then
-            Return F_HashiraExe3(g_HashiraDataMain.HSR_KisuPara.P_TB_UseTable, g_HashiraDataMain.HSR_GusuPara.P_TB_UseTable, g_HashiraDataMain)
-        End If
-        Return F_HashiraExe3("", "", g_HashiraDataMain)
+        Return F_HashiraRun(g_HashiraDataMain, ErrMessage, TempTableCheck)
     End Function
 
     '一括処理

@@ -1076,20 +1076,6 @@ Partial Public Class frmMain3
     ''' when there is none.
     ''' </summary>
     Sub SetMenu()
-
-        Dim Menus() As ToolStripMenuItem = {UsedFileMenu1, UsedFileMenu2, UsedFileMenu3, UsedFileMenu4, UsedFileMenu5}
-        Dim i As Integer
-
-        For i = 0 To 4
-            If i < g_UsedFileList.Count Then
-                Menus(i).Text = g_UsedFileList(g_UsedFileList.Count - 1 - i)
-            Else
-                Menus(i).Text = ""
-            End If
-            Menus(i).Visible = (Menus(i).Text <> "")
-            My.Settings("UseFile" & (i + 1)) = Menus(i).Text
-        Next i
-        ToolStripSeparator4.Visible = (g_UsedFileList.Count > 0)
-
+        F_SetUsedFileMenu(New ToolStripMenuItem() {UsedFileMenu1, UsedFileMenu2, UsedFileMenu3, UsedFileMenu4, UsedFileMenu5}, ToolStripSeparator4, g_UsedFileList)
     End Sub
 End Class

@@ -56,45 +56,17 @@ Public Class frmTable
 
     '--------------------------------------------------------------------------------
     'Function name	: F_ErrCheckValue
-    'Description	: エラーチェック（F_CheckErrHashiraFileの変換テーブルのチェックと同じ）
+    'Description	: エラーチェック（F_CheckErrHashiraFileと同じ変換テーブルのチェック）
     'Parameter	    : ErrMessage    [I/O]   String  : エラー文字列
     '                   Function          [OUT]   Boolean : チェック結果
     '-------------------------------------------------------------------------------
     Public Function F_ErrCheckValue(ByRef ErrMessage As String) As Boolean
-        Dim KisuTable As String = TB_K_UseTable.Text
-        Dim GusuTable As String = F_GusuTable()
+        Dim HashiraData As T_PARAData = g_HashiraDataMain
 
+        HashiraData.HSR_KisuPara.P_TB_UseTable = TB_K_UseTable.Text
+        HashiraData.HSR_GusuPara.P_TB_UseTable = F_GusuTable()
         ErrMessage = ""
-        If g_HashiraDataMain.HSR_AllPage Then
-            If KisuTable = "" And GusuTable = "" Then
-                ErrMessage = "変換テーブルファイルが指定されていないため、実行できません。"
-                Return False
-            End If
-            If F_ExistFile(KisuTable, True) = False And F_ExistFile(GusuTable, True) = False Then
-                ErrMessage = "変換テーブルファイルが存在しないため、実行できません。"
-                Return False
-            End If
-        ElseIf g_HashiraDataMain.HSR_OddPage Then
-            If KisuTable = "" Then
-                ErrMessage = "奇数ページの変換テーブルファイルが指定されていないため、実行できません。"
-                Return False
-            End If
-            If F_ExistFile(KisuTable, True) = False Then
-                ErrMessage = "奇数ページの変換テーブルファイルが存在しないため、実行できません。"
-                Return False
-            End If
-        ElseIf g_HashiraDataMain.HSR_EvenPage Then
-            If GusuTable = "" Then
-                ErrMessage = "偶数ページの変換テーブルファイルが指定されていないため、実行できません。"
-                Return False
-            End If
-            If F_ExistFile(GusuTable, True) = False Then
-                ErrMessage = "偶数ページの変換テーブルファイルが存在しないため、実行できません。"
-                Return False
-            End If
-        End If
-
-        Return True
+        Return F_CheckErrTable(HashiraData, ErrMessage)
     End Function
 
     '--------------------------------------------------------------------------------

@@ -783,93 +783,12 @@ Module mdlProcess
 
             '変換テーブルが有りの場合
             If HashiraData.HSR_TableCheck Then
-                ' With all pages, one named table is enough, and the check passes when at least
-                ' one of the two names exists as a file.
-                If HashiraData.HSR_AllPage Then
-                    ' 2010.06.11 1.07対応
-                    ' 同じファイルを使用していない場合はいずれか一方で設定があれば良い。
-                    If HashiraData.HSR_KisuPara.P_TB_UseTable = "" And HashiraData.HSR_GusuPara.P_TB_UseTable = "" Then
-                        ErrMessage = "変換テーブルファイルが指定されていないため、実行できません。"
-                        Return False
-                    End If
-                    '2010.06.11 1.07で追加
-                    '2020.04.09
-                    If (F_ExistFile(HashiraData.HSR_KisuPara.P_TB_UseTable, True) = False And F_ExistFile(HashiraData.HSR_GusuPara.P_TB_UseTable, True) = False) Then
-                        ErrMessage = "変換テーブルファイルが存在しないため、実行できません。"
-                        Return False
-                    End If
-                Else
-                    ' With odd or even pages only, just that side's table must be named and must
-                    ' exist.
-                    If HashiraData.HSR_OddPage Then
-                        If HashiraData.HSR_KisuPara.P_TB_UseTable = "" Then
-                            ErrMessage = "奇数ページの変換テーブルファイルが指定されていないため、実行できません。"
-                            Return False
-                        End If
-                        '2010.06.11 1.07で追加
-                        If F_ExistFile(HashiraData.HSR_KisuPara.P_TB_UseTable, True) = False Then
-                            ErrMessage = "奇数ページの変換テーブルファイルが存在しないため、実行できません。"
-                            Return False
-                        End If
-                    Else
-                        If HashiraData.HSR_EvenPage Then
-                            If HashiraData.HSR_GusuPara.P_TB_UseTable = "" Then
-                                ErrMessage = "偶数ページの変換テーブルファイルが指定されていないため、実行できません。"
-                                Return False
-                            End If
-                            '2010.07.11 1.07で追加
-                            If F_ExistFile(HashiraData.HSR_GusuPara.P_TB_UseTable, True) = False Then
-                                ErrMessage = "偶数ページの変換テーブルファイルが存在しないため、実行できません。"
-                                Return False
-                            End If
-
-                        End If
-                    End If
-                End If
+                If F_CheckErrTable(HashiraData, ErrMessage) = False Then Return False
             End If
             '2020.04.09
             '空白を含む行を削除するか置換を行う場合に変換テーブルまたは削除文字列範囲が選択されていない場合
             If HashiraData.HSR_BefTableValue.P_CB_BeforeReplace = True Then
-                ' Pre-processing must select range deletion, a table, or both.
-                If HashiraData.HSR_BefTableValue.P_CB_BefRepBetweenDelete = False And _
-                        HashiraData.HSR_BefTableValue.P_CB_BefRepUseTable = False Then
-                    ErrMessage = "入力ファイルの前処理で実行する処理が選択されていないため、実行できません。"
-                    Return False
-                End If
-                If HashiraData.HSR_BefTableValue.P_CB_BefRepBetweenDelete = True Then
-                    '空白を含む行を削除するまたは置換設定の削除文字列範囲チェック
-                    If HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara1 = "" And _
-                            HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara1 = "" And _
-                            HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara2 = "" And _
-                            HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara2 = "" Then
-                        ErrMessage = "削除文字列範囲の先頭文字と末尾文字が１組以上指定されていないため、実行できません。"
-
-                        Return False
-                    End If
-                    '奇数ページの削除文字列範囲のチェック
-                    If (HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara1 = "" And HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara1 <> "") Or _
-                        (HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara1 <> "" And HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara1 = "") Then
-                        ' Each start/end pair must be both set or both empty. A pair with only one
-                        ' side set is rejected even when the other pair is complete.
-                        ErrMessage = "奇数ページの削除文字列範囲の先頭文字と末尾文字が両方指定されていないため、実行できません。"
-                        Return False
-                    End If
-                    '偶数ページの削除文字列範囲のチェック
-                    If (HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara2 = "" And HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara2 <> "") Or _
-                        (HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara2 <> "" And HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara2 = "") Then
-                        ErrMessage = "偶数ページの削除文字列範囲の先頭文字と末尾文字が両方指定されていないため、実行できません。"
-                        Return False
-                    End If
-                End If
-                If HashiraData.HSR_BefTableValue.P_CB_BefRepUseTable = True Then
-                    '空白を含む行を削除するまたは置換を使用する場合の変換テーブルチェック
-                    If F_ExistFile(HashiraData.HSR_BefTableValue.P_TB_BefRepUseTableName, True) = False Then
-                        ErrMessage = "入力ファイルの前処理で指定されている変換テーブルが存在しないため、実行できません。"
-                        Return False
-                    End If
-
-                End If
-
+                If F_CheckErrBefReplace(HashiraData, ErrMessage) = False Then Return False
             End If
 
             ' These fixed-text checks apply whatever page mode is selected. Only choice 2 of
@@ -1006,5 +925,119 @@ Module mdlProcess
 
     End Function
 
+    '***********************************************************************************************************************
+    '* サブ　　名：F_CheckErrTable
+    '* 機能　　　：変換テーブルの指定と存在のチェック（F_CheckErrHashiraFile、変換テーブル設定画面から呼ぶ）
+    '* 返り値　　：True:チェックＯＫ、Flase:チェックＮＧ（ErrMessageに内容）
+    '***********************************************************************************************************************
+    Public Function F_CheckErrTable(ByRef HashiraData As T_PARAData, ByRef ErrMessage As String) As Boolean
+        ' With all pages, one named table is enough, and the check passes when at least
+        ' one of the two names exists as a file.
+        If HashiraData.HSR_AllPage Then
+            ' 2010.06.11 1.07対応
+            ' 同じファイルを使用していない場合はいずれか一方で設定があれば良い。
+            If HashiraData.HSR_KisuPara.P_TB_UseTable = "" And HashiraData.HSR_GusuPara.P_TB_UseTable = "" Then
+                ErrMessage = "変換テーブルファイルが指定されていないため、実行できません。"
+                Return False
+            End If
+            '2010.06.11 1.07で追加
+            '2020.04.09
+            If (F_ExistFile(HashiraData.HSR_KisuPara.P_TB_UseTable, True) = False And F_ExistFile(HashiraData.HSR_GusuPara.P_TB_UseTable, True) = False) Then
+                ErrMessage = "変換テーブルファイルが存在しないため、実行できません。"
+                Return False
+            End If
+        Else
+            ' With odd or even pages only, just that side's table must be named and must
+            ' exist.
+            If HashiraData.HSR_OddPage Then
+                If HashiraData.HSR_KisuPara.P_TB_UseTable = "" Then
+                    ErrMessage = "奇数ページの変換テーブルファイルが指定されていないため、実行できません。"
+                    Return False
+                End If
+                '2010.06.11 1.07で追加
+                If F_ExistFile(HashiraData.HSR_KisuPara.P_TB_UseTable, True) = False Then
+                    ErrMessage = "奇数ページの変換テーブルファイルが存在しないため、実行できません。"
+                    Return False
+                End If
+            Else
+                If HashiraData.HSR_EvenPage Then
+                    If HashiraData.HSR_GusuPara.P_TB_UseTable = "" Then
+                        ErrMessage = "偶数ページの変換テーブルファイルが指定されていないため、実行できません。"
+                        Return False
+                    End If
+                    '2010.07.11 1.07で追加
+                    If F_ExistFile(HashiraData.HSR_GusuPara.P_TB_UseTable, True) = False Then
+                        ErrMessage = "偶数ページの変換テーブルファイルが存在しないため、実行できません。"
+                        Return False
+                    End If
 
+                End If
+            End If
+        End If
+        Return True
+    End Function
+
+    '***********************************************************************************************************************
+    '* サブ　　名：F_CheckErrBefReplace
+    '* 機能　　　：入力ファイルの前処理の設定のチェック（F_CheckErrHashiraFile、付加情報設定画面から呼ぶ）
+    '* 返り値　　：True:チェックＯＫ、Flase:チェックＮＧ（ErrMessageに内容）
+    '***********************************************************************************************************************
+    Public Function F_CheckErrBefReplace(ByRef HashiraData As T_PARAData, ByRef ErrMessage As String) As Boolean
+        ' Pre-processing must select range deletion, a table, or both.
+        If HashiraData.HSR_BefTableValue.P_CB_BefRepBetweenDelete = False And _
+                HashiraData.HSR_BefTableValue.P_CB_BefRepUseTable = False Then
+            ErrMessage = "入力ファイルの前処理で実行する処理が選択されていないため、実行できません。"
+            Return False
+        End If
+        If HashiraData.HSR_BefTableValue.P_CB_BefRepBetweenDelete = True Then
+            '空白を含む行を削除するまたは置換設定の削除文字列範囲チェック
+            If HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara1 = "" And _
+                    HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara1 = "" And _
+                    HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara2 = "" And _
+                    HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara2 = "" Then
+                ErrMessage = "削除文字列範囲の先頭文字と末尾文字が１組以上指定されていないため、実行できません。"
+
+                Return False
+            End If
+            '奇数ページの削除文字列範囲のチェック
+            If (HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara1 = "" And HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara1 <> "") Or _
+                (HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara1 <> "" And HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara1 = "") Then
+                ' Each start/end pair must be both set or both empty. A pair with only one
+                ' side set is rejected even when the other pair is complete.
+                ErrMessage = "奇数ページの削除文字列範囲の先頭文字と末尾文字が両方指定されていないため、実行できません。"
+                Return False
+            End If
+            '偶数ページの削除文字列範囲のチェック
+            If (HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara2 = "" And HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara2 <> "") Or _
+                (HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara2 <> "" And HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara2 = "") Then
+                ErrMessage = "偶数ページの削除文字列範囲の先頭文字と末尾文字が両方指定されていないため、実行できません。"
+                Return False
+            End If
+        End If
+        If HashiraData.HSR_BefTableValue.P_CB_BefRepUseTable = True Then
+            '空白を含む行を削除するまたは置換を使用する場合の変換テーブルチェック
+            If F_ExistFile(HashiraData.HSR_BefTableValue.P_TB_BefRepUseTableName, True) = False Then
+                ErrMessage = "入力ファイルの前処理で指定されている変換テーブルが存在しないため、実行できません。"
+                Return False
+            End If
+
+        End If
+        Return True
+    End Function
+
+
+
+    '***********************************************************************************************************************
+    '* サブ　　名：F_HashiraRun
+    '* 機能　　　：設定をチェックして柱抽出を行う（変換テーブルを使う時は奇数・偶数ページのテーブルを渡す）
+    '* 返り値　　：True:正常終了、False:エラー（チェックのエラーはErrMessageに内容）
+    '* 備考　　　：呼び出し元　：実行、一括処理、起動処理（/AUTO）
+    '***********************************************************************************************************************
+    Public Function F_HashiraRun(ByRef HashiraData As T_PARAData, ByRef ErrMessage As String, ByRef TempTableCheck As String) As Boolean
+        If F_CheckErrHashiraFile(HashiraData, ErrMessage, TempTableCheck) = False Then Return False
+        If HashiraData.HSR_TableCheck Then
+            Return F_HashiraExe3(HashiraData.HSR_KisuPara.P_TB_UseTable, HashiraData.HSR_GusuPara.P_TB_UseTable, HashiraData)
+        End If
+        Return F_HashiraExe3("", "", HashiraData)
+    End Function
 End Module

@@ -105,7 +105,7 @@ Partial Public Class frmMain
         F_DeleteDirectory(sTempPath)
     End Sub
 
-    Private Sub NewMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewMenu.Click
+    Private Sub NewMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewMenu.Click, NewToolStrip.Click
         If keikoku <> F_compare() Then
             Dim msg As DialogResult = MessageBox.Show("保存されていない設定内容があります。" & vbCrLf & "上書き保存しますか？", g_AppliTitle, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If msg = Windows.Forms.DialogResult.Yes Then
@@ -129,7 +129,7 @@ Partial Public Class frmMain
         keikoku = F_compare()
     End Sub
 
-    Private Sub OpenMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenMenu.Click
+    Private Sub OpenMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenMenu.Click, OpenToolStrip.Click
 
 
         If (keikoku <> F_compare()) Then
@@ -172,14 +172,6 @@ Partial Public Class frmMain
 
         SetMenu()
         keikoku = F_compare()
-    End Sub
-
-    Private Sub NewToolStrip_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewToolStrip.Click
-        Call NewMenu_Click(sender, e)
-    End Sub
-
-    Private Sub OpenToolStrip_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenToolStrip.Click
-        Call OpenMenu_Click(sender, e)
     End Sub
 
     Private Sub SaveAsMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveAsMenu.Click

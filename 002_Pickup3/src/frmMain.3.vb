@@ -361,17 +361,7 @@ Partial Public Class frmMain
 
 	''使用中ファイルメニューの表示（新しい順、UsedFile1 が g_UsedFileList の最後）
 	Sub SetMenu()
-		Dim Items() As ToolStripMenuItem = {UsedFile1, UsedFile2, UsedFile3, UsedFile4, UsedFile5}
-		For ii As Integer = 0 To 4
-			If ii < g_UsedFileList.Count Then
-				Items(ii).Text = g_UsedFileList(g_UsedFileList.Count - 1 - ii)
-			Else
-				Items(ii).Text = ""
-			End If
-			Items(ii).Visible = (Items(ii).Text <> "")
-			My.Settings("UseFile" & (ii + 1)) = Items(ii).Text
-		Next
-		ToolStripSeparator4.Visible = (g_UsedFileList.Count > 0)
+		F_SetUsedFileMenu(New ToolStripMenuItem() {UsedFile1, UsedFile2, UsedFile3, UsedFile4, UsedFile5}, ToolStripSeparator4, g_UsedFileList)
 	End Sub
 
 	''読み込んだ設定に合わせて画面を整える（クリックイベントは起きないため）

@@ -1521,6 +1521,23 @@ PerlChecked:
 
     End Function
 
+    '使用中ファイルのメニュー表示：新しい順（1番目がUsedFileListの最後）、ファイルのない項目は隠す。
+    'My.Settings.UseFile1～5もメニューと同じにする
+    Public Sub F_SetUsedFileMenu(ByVal Menus() As ToolStripMenuItem, ByVal Separator As ToolStripSeparator, ByVal UsedFileList As ArrayList)
+        Dim i As Integer
+
+        For i = 0 To 4
+            If i < UsedFileList.Count Then
+                Menus(i).Text = UsedFileList(UsedFileList.Count - 1 - i)
+            Else
+                Menus(i).Text = ""
+            End If
+            Menus(i).Visible = (Menus(i).Text <> "")
+            My.Settings("UseFile" & (i + 1)) = Menus(i).Text
+        Next i
+        Separator.Visible = (UsedFileList.Count > 0)
+    End Sub
+
     Public Function F_SetFolderOutFile(ByVal InFolder As String, ByVal inFileList As ArrayList, ByVal OutFolder As String) As ArrayList
         Dim tmpText As String
         Dim OutFileList As New ArrayList

@@ -9,12 +9,14 @@ Namespace My
             Dim ErrMessage As String = ""
             Dim TempTableCheck As String = ""
 
-            Call F_GetJPerlPath(g_PerlPath)
             Call F_ClearGlobalData(g_HashiraDataMain)
             Call F_DeleteFile(TempLogFile)      '処理ログはこの起動の分だけにする
             If F_ReadCommand(TempLogFile, AutoFlg) = False Or AutoFlg <> 1 Then Exit Sub
 
-            If frmMain3.F_HashiraRun(ErrMessage, TempTableCheck) = False Then
+            'Perlのパスを取得（画面で起動する時はフォームのLoadで取得する）
+            Call F_GetJPerlPath(g_PerlPath)
+
+            If F_HashiraRun(g_HashiraDataMain, ErrMessage, TempTableCheck) = False Then
                 If ErrMessage = "" Then ErrMessage = "柱抽出処理に失敗しました。"
                 Call F_ErrEnd("▲エラー" & vbTab & ErrMessage, TempLogFile, g_LogFIle)
             End If
