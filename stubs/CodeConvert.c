@@ -94,8 +94,9 @@ void ShareExclusive(int flag)
     share_flag = flag;
 }
 
-/* 0 cannot read, 2 ANSI (no BOM, ASCII only or not UTF-8), 3 UTF-16LE BOM, 4 UTF-16BE BOM,
-   5 UTF-8 BOM, 6 UTF-8 without BOM (the caller re-checks this one against ANSI). */
+/* 0 cannot read, 2 ANSI (ASCII only, not UTF-8, or UTF-8 with BOM: ANSI is UTF-8 here, and the program's
+   own files written as ANSI get a BOM), 3 UTF-16LE BOM, 4 UTF-16BE BOM,
+   6 UTF-8 without BOM (the caller re-checks this one against ANSI). */
 int GetEncodingType2(const char *file)
 {
     size_t len, i;
@@ -104,8 +105,7 @@ int GetEncodingType2(const char *file)
     if (!b) return 0;
     if (len >= 2 && b[0] == 0xFF && b[1] == 0xFE) r = 3;
     else if (len >= 2 && b[0] == 0xFE && b[1] == 0xFF) r = 4;
-    else if (len >= 3 && !memcmp(b, "\xEF\xBB\xBF", 3)) r = 5;
-    else {
+    else if (len < 3 || memcmp(b, "\xEF\xBB\xBF", 3)) {
         for (i = 0; i < len; i += n) {
             if (!(n = utf8_len(b + i, len - i))) break;
             if (n > 1) wide = 1;

@@ -1,7 +1,7 @@
 #!/usr/bin/perl
 # Stand-in for hashira3.pl, the running-head (柱) script of 柱抽出ユーティリティ.
 #   hashira3.pl PARA IN OUT  (F_Hashira3ExecutePerl2)    hashira3.pl PARA  (F_BatSavePara's .bat: IN, OUT = H2, H3)
-# PARA is an .hsr as F_HsrSavePara3 writes it; IN, OUT and PARA are UTF-8. Rules:
+# PARA is an .hsr as F_HsrSavePara3 writes it; IN, OUT and PARA are UTF-8 (a leading BOM is skipped). Rules:
 # - A page starts at a page tag <C POSI ... p=N...> (N = its page number); following tags with the same N
 #   continue that page. Text before the first tag is on no page: it gets no head, but its heads carry on.
 #   The unit (scope) a head is taken from is the page, or, when H12 (the single-page radio) is not True, the
@@ -28,7 +28,7 @@
 # - For replace3.pl (always with IN OUT; with PARA alone when H10 says a table follows) each page starts with
 #   \x01N\x02 and AddBefore..AddAfter is put in \x03..\x04; replace3.pl removes these marks.
 use strict; use warnings; use utf8; use POSIX 'floor';
-sub slurp { open my $f, '<:encoding(UTF-8)', $_[0] or die "$_[0]: $!\n"; local $/; my $t = <$f>; $t // '' }
+sub slurp { open my $f, '<:encoding(UTF-8)', $_[0] or die "$_[0]: $!\n"; local $/; my $t = <$f>; ($t // '') =~ s/^\x{FEFF}//r }
 sub is { lc($_[0] // '') eq 'true' }
 my %H; for (split /\r?\n/, slurp($ARGV[0])) { s/^\x{FEFF}//; my @f = split /\t/, $_, -1; $H{$f[0]} = [@f, ('') x 8] }
 sub h { exists $H{$_[0]} ? $H{$_[0]}[$_[1]] : $_[2] // '' }

@@ -2,7 +2,7 @@
 # Stand-in for replace3.pl, the conversion-table step of 柱抽出ユーティリティ after hashira3.pl.
 #   replace3.pl PARA TMP OUT KTABLE GTABLE  (F_Hashira3ExecutePerl2; an empty or missing table is none)
 #   replace3.pl PARA  (F_BatSavePara's .bat: converts H3 in place, tables H10 fields 2, 3 when field 1 is 1)
-# Texts, tables and PARA (.hsr) are UTF-8. Rules:
+# Texts, tables and PARA (.hsr) are UTF-8 (a leading BOM is skipped). Rules:
 # - Table lines as F_MakePerlFromTable reads them: blank lines and lines starting with # skipped, lines without
 #   TAB or ／ skipped; before<TAB>after (else before／after); 【改行】 is \n, \u and \_ escapes get their
 #   backslash doubled; each line is Perl's s/before/after/g, applied in table order to each line of the text,
@@ -13,7 +13,7 @@
 #   With H20 field 1 not False (柱内だけを変換) only the heads' text is converted. Without a table it copies.
 # - It writes no sub.pl.
 use strict; use warnings; use utf8;
-sub slurp { open my $f, '<:encoding(UTF-8)', $_[0] or die "$_[0]: $!\n"; local $/; my $t = <$f>; $t // '' }
+sub slurp { open my $f, '<:encoding(UTF-8)', $_[0] or die "$_[0]: $!\n"; local $/; my $t = <$f>; ($t // '') =~ s/^\x{FEFF}//r }
 my %H; for (split /\r?\n/, slurp($ARGV[0])) { s/^\x{FEFF}//; my @f = split /\t/, $_, -1; $H{$f[0]} = [@f, ('') x 8] }
 sub h { exists $H{$_[0]} ? $H{$_[0]}[$_[1]] : '' }
 my ($in, $out, @t) = @ARGV > 1 ? @ARGV[1 .. 4] : (h('H3', 1), h('H3', 1), h('H10', 1) eq '1' ? (h('H10', 2), h('H10', 3)) : ());

@@ -52,6 +52,24 @@ Public Class HashiraRunTests
         Assert.Equal(Expected("第1部　序", "方法", "第2部　結果"), File.ReadAllText(OutFile))
     End Sub
 
+    ' 前処理: a delete range and a pre-processing table on an LF-only input; the heads come from the converted text.
+    <Fact>
+    Public Sub PreprocessingDeletesRangeAndAppliesTable()
+        Dim f = RunForm()
+        File.WriteAllText(InFile, Replace(Input, "本文の章。", "本文の<C HSRAUTO>消す<C /HSRAUTO>章。"))
+        Dim table = Path.Combine(Dir, "bef.txt")
+        File.WriteAllText(table, "本文" & vbTab & "ほんぶん" & vbLf & "第2章" & vbTab & "第二章" & vbLf)
+        With g_HashiraDataMain.HSR_BefTableValue
+            .P_CB_BeforeReplace = True
+            .P_CB_BefRepUseTable = True
+            .P_TB_BefRepUseTableName = table
+        End With
+        Dim msg = "", report = ""
+        Assert.True(f.F_DoHashira(msg, report), msg)
+        Assert.Equal(Replace(Expected("第1章　序", "方法", "第二章　結果"), "本文", "ほんぶん").Replace("■第2章", "■第二章"), File.ReadAllText(OutFile))
+        Assert.Equal("<"c, ChrW(File.ReadAllBytes(OutFile)(0)))
+    End Sub
+
     ' An input that is not ANSI is converted for the scripts and its output converted back to Unicode.
     <Fact>
     Public Sub UnicodeInputGivesUnicodeOutput()

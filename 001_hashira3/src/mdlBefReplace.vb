@@ -232,7 +232,7 @@ Module mdlBefReplace
                 StrData = ""
                 StrData = sr.ReadToEnd()
                 StrData = Replace(StrData, vbCrLf, "<C Hashira_vbCrLf>")
-                StrData = Replace(StrData, vbLf, "<C Hashira_vbLF>")
+                StrData = Replace(StrData, vbLf, "<C Hashira_vbLF>" & "<C Hashira_vbCrLf>")
                 strs = Split(StrData, "<C Hashira_vbCrLf>")
                 For cntGyou = 0 To UBound(strs)
                     str = strs(cntGyou)
