@@ -133,4 +133,22 @@ Public Class PickupRunTests
         Assert.Equal("同上の場合に使用するマークが入力されていないため、実行できません。", err)
         Assert.False(File.Exists(Dir & "idx.txt"))
     End Sub
+
+    ' A missing input is refused on each tab, before an earlier run's output could pass for this run's.
+    <Fact>
+    Public Sub MissingInputIsRefusedAndOldOutputKept()
+        Dim f = Pickup3.My.MyProject.Forms.frmMain
+        Dim old = Put("old.txt", "前回の出力")
+        f.Text_PickInFile.Text = Dir & "none.txt" : f.Text_ReInFile.Text = Dir & "none.txt" : f.Text_KomaInFile.Text = Dir & "none.txt"
+        f.Check_Index.Checked = True
+        f.Text_Index.Text = old : f.Text_ReOutFile.Text = old : f.Text_KomaOutFile.Text = old
+        f.Text_KomaKanri.Text = Put("k.sty", "[KOMA 商品]")
+        Dim err As String = ""
+        For Each t In {f.TabPage1, f.TabPage2, f.TabPage3}
+            f.TabControl.SelectedTab = t
+            Assert.False(f.F_PickUp3Exe(err))
+            Assert.Equal("入力ファイルが存在しないため、実行できません。", err)
+        Next
+        Assert.Equal({"前回の出力"}, Lines("old.txt"))
+    End Sub
 End Class

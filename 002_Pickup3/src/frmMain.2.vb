@@ -60,7 +60,7 @@ Partial Public Class frmMain
         ' The Perl path is read first and then checked, so a missing interpreter is also treated
         ' as an incomplete install.
         If F_ExistFile(g_PerlPath, True) = False Then
-            MessageBox.Show("柱抽出ユーティリティに必要なファイルが足りません。再インストールを行ってください。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("標準抽出ユーティリティに必要なファイルが足りません。再インストールを行ってください。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End
         End If
 

@@ -132,26 +132,37 @@ Partial Public Class frmMain
         If TabControl.SelectedTab Is TabPage2 Then
             If Text_ReInFile.Text = "" Then
                 ErrMessage = "入力ファイルが指定されていないため、実行できません。"
+            ElseIf F_ExistFile(Text_ReInFile.Text, True) = False Then
+                ErrMessage = "入力ファイルが存在しないため、実行できません。"
             ElseIf Text_ReOutFile.Text = "" Then
                 ErrMessage = "出力ファイルが指定されていないため、実行できません。"
             End If
         ElseIf TabControl.SelectedTab Is TabPage3 Then
             If Text_KomaInFile.Text = "" Then
                 ErrMessage = "入力ファイルが指定されていないため、実行できません。"
+            ElseIf F_ExistFile(Text_KomaInFile.Text, True) = False Then
+                ErrMessage = "入力ファイルが存在しないため、実行できません。"
             ElseIf Text_KomaOutFile.Text = "" Then
                 ErrMessage = "出力ファイルが指定されていないため、実行できません。"
             ElseIf Text_KomaKanri.Text = "" Then
                 ErrMessage = "こま名管理用ファイルが指定されていないため、実行できません。"
+            ElseIf F_ExistFile(Text_KomaKanri.Text, True) = False Then
+                ErrMessage = "こま名管理用ファイルが存在しないため、実行できません。"
             End If
         Else
-            If Text_PickInFile.Text = "" And (Check_Index.Checked Or Check_Contents.Checked Or Check_Title.Checked Or Check_Entry.Checked Or (Check_Same.Checked And Not Check_SameHashi.Checked)) Then
+            Dim ReadsInFile As Boolean = Check_Index.Checked Or Check_Contents.Checked Or Check_Title.Checked Or Check_Entry.Checked Or (Check_Same.Checked And Not Check_SameHashi.Checked)
+            If Text_PickInFile.Text = "" And ReadsInFile Then
                 ErrMessage = "入力ファイルが指定されていないため、実行できません。"
+            ElseIf ReadsInFile And F_ExistFile(Text_PickInFile.Text, True) = False Then
+                ErrMessage = "入力ファイルが存在しないため、実行できません。"
             ElseIf Check_Index.Checked And Text_Index.Text = "" Then
                 ErrMessage = "索引抽出の出力ファイルが指定されていないため、実行できません。"
             ElseIf Check_Contents.Checked And Text_Contents.Text = "" Then
                 ErrMessage = "目次抽出の出力ファイルが指定されていないため、実行できません。"
             ElseIf (Check_Title.Checked Or (Check_Same.Checked And Check_SameHashi.Checked)) And Text_Title.Text = "" Then
                 ErrMessage = "柱処理の出力ファイルが指定されていないため、実行できません。"
+            ElseIf Check_Same.Checked And Check_SameHashi.Checked And Not Check_Title.Checked And F_ExistFile(Text_Title.Text, True) = False Then
+                ErrMessage = "柱処理の出力ファイルが存在しないため、実行できません。"
             ElseIf Check_Same.Checked And Text_Same.Text = "" Then
                 ErrMessage = "同上処理の出力ファイルが指定されていないため、実行できません。"
             ElseIf Check_Same.Checked And RadioBtn_String.Checked And Text_String.Text = "" Then
@@ -160,6 +171,8 @@ Partial Public Class frmMain
                 ErrMessage = "見出抽出の出力ファイルが指定されていないため、実行できません。"
             ElseIf Check_Entry.Checked And Text_EntryTable.Text = "" Then
                 ErrMessage = "見出テーブルファイルが指定されていないため、実行できません。"
+            ElseIf Check_Entry.Checked And F_ExistFile(Text_EntryTable.Text, True) = False Then
+                ErrMessage = "見出テーブルファイルが存在しないため、実行できません。"
             End If
         End If
         Return ErrMessage = ""
