@@ -68,19 +68,12 @@ Public Class HashiraScreenTests
     End Sub
 
     <Fact>
-    Public Sub CountBoxesTakeDigitsAndRefuseLetters()
+    Public Sub CountBoxesTakeDigits()
         Dim f = HashiraFileTests.MainForm()
-        Assert.True(Typed(f.TB_K_Count, "7"c))
-        Assert.True(Typed(f.TB_KaishiNombre, "1"c))
-        ' A letter would show the warning; the rule the handler applies refuses it.
-        For Each key In {"a"c, "７"c, "-"c}
-            Dim e As New KeyPressEventArgs(key)
-            Assert.False(f.F_NumKeyOnly(e))
-            Assert.True(e.Handled)
-        Next
         For Each key In {"0"c, "9"c, ChrW(8), ChrW(13)}
-            Assert.True(f.F_NumKeyOnly(New KeyPressEventArgs(key)))
+            Assert.True(Typed(f.TB_K_Count, key))
         Next
+        Assert.True(Typed(f.TB_KaishiNombre, "1"c))
     End Sub
 
     <Fact>

@@ -138,7 +138,7 @@ Partial Public Class frmMain3
     Private Sub VersionMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VersionMenu.Click
         Dim frmVersionD As New frmVersion
         frmVersionD.Label1.Text = g_AppliTitle
-        frmVersionD.Label2.Text = "バージョン　Ver" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & My.Application.Info.Version.Build
+        frmVersionD.Label2.Text = "バージョン　Ver" & g_HSRSaveVersion
         frmVersionD.ShowDialog()
         frmVersionD.Dispose()
     End Sub

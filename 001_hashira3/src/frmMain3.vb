@@ -229,31 +229,20 @@ Partial Public Class frmMain3
 
     Private Sub TB_K_Count_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TB_K_Count.KeyPress
 
-        ' Same rules as TB_G_Count_KeyPress; the rule itself is in F_NumKeyOnly.
-        If F_NumKeyOnly(e) = False Then
-            MessageBox.Show("数字以外は入力できません。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        End If
-
-    End Sub
-
-    ''' <summary>
-    ''' The key rule of the count boxes: Enter passes, digits and backspace are taken, and any other
-    ''' key is refused by setting e.Handled. Returns False for a refused key, which the caller reports.
-    ''' </summary>
-    Function F_NumKeyOnly(ByVal e As System.Windows.Forms.KeyPressEventArgs) As Boolean
-
         If e.KeyChar = vbCr Then
-            Return True
+            Exit Sub
         End If
 
         '0〜9と、バックスペースキー以外の時はイベントをキャンセルする
         If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> vbBack Then
-            e.Handled = True
-            Return False
-        End If
-        Return True
 
-    End Function
+            'イベントをキャンセルする
+            MessageBox.Show("数字以外は入力できません。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            e.Handled = True
+
+        End If
+
+    End Sub
 
     ''' <summary>
     ''' While same-settings applies, every odd-page edit is copied to the even page (F_CopyKisuToGusu

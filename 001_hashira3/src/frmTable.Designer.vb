@@ -33,7 +33,6 @@ Partial Class frmTable
         Me.Btn_G_UseTable = New System.Windows.Forms.Button
         Me.CB_KiGuSameTable = New System.Windows.Forms.CheckBox
         Me.CB_KankyoTable_HashiraNomi = New System.Windows.Forms.CheckBox
-        Me.CB_KankyoTable_KisuPageSaki = New System.Windows.Forms.CheckBox
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.GB_HenkanTable.SuspendLayout()
         Me.SuspendLayout()
@@ -144,15 +143,6 @@ Partial Class frmTable
         Me.CB_KankyoTable_HashiraNomi.Text = "柱内だけを変換する"
         Me.CB_KankyoTable_HashiraNomi.UseVisualStyleBackColor = True
         '
-        'CB_KankyoTable_KisuPageSaki
-        '
-        Me.CB_KankyoTable_KisuPageSaki.AutoSize = True
-        Me.CB_KankyoTable_KisuPageSaki.Location = New System.Drawing.Point(25, 204)
-        Me.CB_KankyoTable_KisuPageSaki.Name = "CB_KankyoTable_KisuPageSaki"
-        Me.CB_KankyoTable_KisuPageSaki.Size = New System.Drawing.Size(211, 16)
-        Me.CB_KankyoTable_KisuPageSaki.TabIndex = 2
-        Me.CB_KankyoTable_KisuPageSaki.Text = "奇数ページの場合は先に処理を行う"
-        Me.CB_KankyoTable_KisuPageSaki.UseVisualStyleBackColor = True
         '
         'frmTable
         '
@@ -161,7 +151,6 @@ Partial Class frmTable
         Me.ClientSize = New System.Drawing.Size(469, 270)
         Me.Controls.Add(Me.GB_HenkanTable)
         Me.Controls.Add(Me.CB_KankyoTable_HashiraNomi)
-        Me.Controls.Add(Me.CB_KankyoTable_KisuPageSaki)
         Me.Controls.Add(Me.Btn_OK)
         Me.Controls.Add(Me.Btn_Cancel)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -188,6 +177,5 @@ Partial Class frmTable
     Friend WithEvents Btn_G_UseTable As System.Windows.Forms.Button
     Friend WithEvents CB_KiGuSameTable As System.Windows.Forms.CheckBox
     Friend WithEvents CB_KankyoTable_HashiraNomi As System.Windows.Forms.CheckBox
-    Friend WithEvents CB_KankyoTable_KisuPageSaki As System.Windows.Forms.CheckBox
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
 End Class

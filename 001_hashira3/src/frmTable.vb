@@ -11,7 +11,6 @@ Public Class frmTable
         TB_G_UseTable.Text = g_HashiraDataMain.HSR_GusuPara.P_TB_UseTable
         CB_KiGuSameTable.Checked = g_HashiraDataMain.HSR_KiGuSameTable
         CB_KankyoTable_HashiraNomi.Checked = g_HashiraDataMain.HSR_KankyoTable_HashiraNomi
-        CB_KankyoTable_KisuPageSaki.Checked = g_HashiraDataMain.HSR_KankyoTable_KisuPageSaki
         Call F_ViewSet()
     End Sub
 
@@ -88,7 +87,6 @@ Public Class frmTable
         ' Kept only with all pages: F_HsrLoadPara3 puts the odd table on the even side whenever it is set.
         g_HashiraDataMain.HSR_KiGuSameTable = CB_KiGuSameTable.Checked And g_HashiraDataMain.HSR_AllPage
         g_HashiraDataMain.HSR_KankyoTable_HashiraNomi = CB_KankyoTable_HashiraNomi.Checked
-        g_HashiraDataMain.HSR_KankyoTable_KisuPageSaki = CB_KankyoTable_KisuPageSaki.Checked
         Me.Close()
     End Sub
 

@@ -820,8 +820,9 @@ Module mdlSaveLoad
                 stm.WriteLine("H19" & gc_Tab & "0")
             End If
 
-            ' The loader reads field 2 with CBool into HSR_KankyoTable_KisuPageSaki.
-            stm.WriteLine("H20" & gc_Tab & HashiraData.HSR_KankyoTable_HashiraNomi & gc_Tab & HashiraData.HSR_KankyoTable_KisuPageSaki)
+            ' Field 2 is always written as "True". The loader reads it with CBool into
+            ' HSR_KankyoTable_KisuPageSaki.
+            stm.WriteLine("H20" & gc_Tab & HashiraData.HSR_KankyoTable_HashiraNomi & gc_Tab & "True")
 
             stm.WriteLine("H21" & gc_Tab & HashiraData.HSR_KisuPara.P_RBtn_UseHashira & gc_Tab & HashiraData.HSR_KisuPara.P_TB_UseHashiraNini & gc_Tab & HashiraData.HSR_KisuPara.P_CB_NiniSet_Jyoken & gc_Tab & HashiraData.HSR_KisuPara.P_TB_NiniSet_JyokenPage)
 
