@@ -30,7 +30,7 @@
 use strict; use warnings; use utf8; use POSIX 'floor';
 sub slurp { open my $f, '<:encoding(UTF-8)', $_[0] or die "$_[0]: $!\n"; local $/; my $t = <$f>; ($t // '') =~ s/^\x{FEFF}//r }
 sub is { lc($_[0] // '') eq 'true' }
-my %H; for (split /\r?\n/, slurp($ARGV[0])) { s/^\x{FEFF}//; my @f = split /\t/, $_, -1; $H{$f[0]} = [@f, ('') x 8] }
+my %H; for (split /\r?\n/, slurp($ARGV[0])) { my @f = split /\t/, $_, -1; $H{$f[0]} = [@f, ('') x 8] }
 sub h { exists $H{$_[0]} ? $H{$_[0]}[$_[1]] : $_[2] // '' }
 my ($in, $out) = @ARGV > 1 ? @ARGV[1, 2] : (h('H2', 1), h('H3', 1));
 my $marks = @ARGV > 1 || (h('H10', 1) eq '1' && h('H10', 2) ne '');

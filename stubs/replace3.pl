@@ -14,7 +14,7 @@
 # - It writes no sub.pl.
 use strict; use warnings; use utf8;
 sub slurp { open my $f, '<:encoding(UTF-8)', $_[0] or die "$_[0]: $!\n"; local $/; my $t = <$f>; ($t // '') =~ s/^\x{FEFF}//r }
-my %H; for (split /\r?\n/, slurp($ARGV[0])) { s/^\x{FEFF}//; my @f = split /\t/, $_, -1; $H{$f[0]} = [@f, ('') x 8] }
+my %H; for (split /\r?\n/, slurp($ARGV[0])) { my @f = split /\t/, $_, -1; $H{$f[0]} = [@f, ('') x 8] }
 sub h { exists $H{$_[0]} ? $H{$_[0]}[$_[1]] : '' }
 my ($in, $out, @t) = @ARGV > 1 ? @ARGV[1 .. 4] : (h('H3', 1), h('H3', 1), h('H10', 1) eq '1' ? (h('H10', 2), h('H10', 3)) : ());
 $t[1] = $t[0] if lc h('H10', 4) eq 'true';
@@ -22,7 +22,7 @@ sub table {
     my $f = shift; return undef unless defined $f && $f ne '' && -f $f;
     my $code = '';
     for (split /\r?\n/, slurp($f)) {
-        s/^\x{FEFF}//; next if /^#/ || !/\t|／/;
+        next if /^#/ || !/\t|／/;
         my ($a, $b) = /\t/ ? split /\t/, $_, -1 : split /／/, $_, -1;
         for ($a, $b) { s/【改行】/\\n/g; s/([^\\]*)\\[uU]([0-9a-fA-F])/$1\\\\u$2/g; s/([^\\]*)\\_([a-zA-Z])/$1\\\\_$2/g }
         $code .= $a =~ /\\n/ ? "s/$a/$b/g;\n" : "if (s/(\\r?\\n)\\z//) { my \$e = \$1; s/$a/$b/g; \$_ .= \$e } else { s/$a/$b/g }\n";
