@@ -56,17 +56,19 @@ Public Class HashiraRunTests
     <Fact>
     Public Sub PreprocessingDeletesRangeAndAppliesTable()
         Dim f = RunForm()
-        File.WriteAllText(InFile, Replace(Input, "本文の章。", "本文の<C HSRAUTO>消す<C /HSRAUTO>章。"))
+        ' The second range has one mark for its start and end; a mark with no partner stays.
+        File.WriteAllText(InFile, Replace(Input, "本文の章。", "本文の<C HSRAUTO>消す<C /HSRAUTO>※注※章。※"))
         Dim table = Path.Combine(Dir, "bef.txt")
         File.WriteAllText(table, "本文" & vbTab & "ほんぶん" & vbLf & "第2章" & vbTab & "第二章" & vbLf)
         With g_HashiraDataMain.HSR_BefTableValue
             .P_CB_BeforeReplace = True
+            .P_TB_BefRepStartChara2 = "※" : .P_TB_BefRepEndChara2 = "※"
             .P_CB_BefRepUseTable = True
             .P_TB_BefRepUseTableName = table
         End With
         Dim msg = "", report = ""
         Assert.True(f.F_DoHashira(msg, report), msg)
-        Assert.Equal(Replace(Expected("第1章　序", "方法", "第二章　結果"), "本文", "ほんぶん").Replace("■第2章", "■第二章"), File.ReadAllText(OutFile))
+        Assert.Equal(Replace(Expected("第1章　序", "方法", "第二章　結果"), "本文の章。", "ほんぶんの章。※").Replace("■第2章", "■第二章"), File.ReadAllText(OutFile))
         Assert.Equal("<"c, ChrW(File.ReadAllBytes(OutFile)(0)))
     End Sub
 

@@ -116,6 +116,7 @@ Module mdlBefReplace
             End If
             Return True
         Catch ex As Exception
+            ErrMessage = ex.Message
             Return False
         End Try
 
@@ -238,7 +239,8 @@ Module mdlBefReplace
                     str = strs(cntGyou)
                     strs2 = Split(str, StartChara)
                     For pos_i = 1 To UBound(strs2)
-                        If StartChara = EndChara Then
+                        ' With one mark for both ends, the text after a last mark with no partner stays.
+                        If StartChara = EndChara And pos_i < UBound(strs2) Then
                             tmpStr = ""
                             If F_GetCPOSIString(strs2(pos_i), tmpStr) = False Then
                                 tmpStr = ""

@@ -195,6 +195,8 @@ Module mdlProcess
         If F_CodeConvert(file2, TempFile2, 2, True, Temp) = False Then Return False
         If F_OpenReadFile(TempFile1, List1) = False Then Return False
         If F_OpenReadFile(TempFile2, List2) = False Then Return False
+        Call F_DeleteFile(TempFile1, True)
+        Call F_DeleteFile(TempFile2, True)
 
         If List1.Count >= List2.Count Then
             max = List1.Count
@@ -649,6 +651,7 @@ Module mdlProcess
                 ' and a fresh output path is taken so the script does not write over its own
                 ' input.
                 If F_BerReplace(TempInFile, TempOutFile, HashiraData.HSR_BefTableValue, ErrMessage) = False Then Return False
+                Call F_DeleteFile(TempInFile, True)
                 TempInFile = TempOutFile
                 Call F_GetTempFile(g_DefaultTempPath & "TempOutFile.txt", TempOutFile)
                 If F_ChangeExtension(TempOutFile, F_GetFileExtension(HashiraData.HSR_OutFile, False), TempOutFile) = False Then
@@ -858,6 +861,7 @@ Module mdlProcess
                     Return False
                 End If
                 Call F_CopyFile(tempfile, HashiraData.HSR_OutFile, True)
+                Call F_DeleteFile(tempfile, True)
             Else
                 ' When there is no output file yet, creating and then deleting one shows that the
                 ' path can be written to, and leaves nothing behind.

@@ -11,7 +11,7 @@ Module mdlSaveLoad
     ''' no such line is found or the file cannot be read.
     ''' </summary>
     Public Function F_BatLoadPara(ByVal LoadFileName As String) As Boolean
-        Dim sr As StreamReader
+        Dim sr As StreamReader = Nothing
         Dim textline As String
         Dim IDCnt As Short
         Dim LoadSplit() As String '設定ファイルの項目分割用
@@ -53,6 +53,7 @@ Module mdlSaveLoad
         Catch ex As System.Exception
             'ファイルオープンに失敗した時
 
+            If Not sr Is Nothing Then sr.Close()
             Return False
         End Try
 
@@ -175,13 +176,13 @@ Module mdlSaveLoad
         End If
 
 
+        Dim sr As StreamReader = Nothing
         Try
 
             ' Keys missing from the file keep the values F_ClearGlobalData sets. After the loop,
             ' some even-page values are then filled in from the odd-page ones.
             F_ClearGlobalData(HashiraData)
 
-            Dim sr As StreamReader
             sr = New StreamReader(loadfilename, System.Text.Encoding.Default)
 
             'ファイル読み込み
@@ -687,6 +688,7 @@ Module mdlSaveLoad
 
         Catch ex As System.Exception
             'ファイルオープンに失敗した時
+            If Not sr Is Nothing Then sr.Close()
             Return False
         End Try
 
