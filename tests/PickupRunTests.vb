@@ -66,17 +66,20 @@ Public Class PickupRunTests
     Public Sub IndexReworkMergesPageNumbers()
         Dim f = Pickup3.My.MyProject.Forms.frmMain
         f.TabControl.SelectedTab = f.TabPage2
-        f.Text_ReInFile.Text = Put("idx.txt",
+        ' Files in a folder whose path is longer than the short-path buffer (80) reach the script whole.
+        Dim deep = New String("d"c, 80) & "/"
+        Directory.CreateDirectory(Dir & deep)
+        f.Text_ReInFile.Text = Put(deep & "idx.txt",
             "索引" & vbTab & "さくいん" & vbTab & "3",
             "索引" & vbTab & "さくいん" & vbTab & "1",
             "索引" & vbTab & "さくいん" & vbTab & "3",
             "用語" & vbTab & "ようご" & vbTab & "2")
-        f.Text_ReOutFile.Text = Dir & "out.txt"
+        f.Text_ReOutFile.Text = Dir & deep & "out.txt"
         f.Check_BeforeLine.Checked = False
 
         Dim err As String = ""
         Assert.True(f.F_PickUp3Exe(err), err)
-        Assert.Equal({"索引" & vbTab & "さくいん" & vbTab & "1,3", "用語" & vbTab & "ようご" & vbTab & "2"}, Lines("out.txt"))
+        Assert.Equal({"索引" & vbTab & "さくいん" & vbTab & "1,3", "用語" & vbTab & "ようご" & vbTab & "2"}, Lines(deep & "out.txt"))
     End Sub
 
     <Fact>

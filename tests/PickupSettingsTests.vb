@@ -123,7 +123,37 @@ Public Class PickupSettingsTests
         f.ClearControl()
         Assert.False(mdlLoadSave.F_LoadBat(f.TabControl, file))
         Assert.Equal("", f.Text_Index.Text)
+
+        ' Refused from the recent-file menu while another file is in use: no file is in use after it, so
+        ' an overwrite save asks for a name (cancelled) and the other file keeps its settings.
+        Dim used = TempBat("d.bat")
+        f.Text_Index.Text = "C:\索引.txt"
+        Assert.True(mdlLoadSave.F_SaveBat(f.TabControl, used))
+        mdlPickup.g_UsedFileList.Clear()
+        mdlPickup.g_UsedFileList.AddRange({file, used})
+        f.SetMenu()
+        Baseline()
+        f.UsedFile1.PerformClick()
+        Using New Dismisser
+            f.UsedFile2.PerformClick()
+            f.SaveMenu.PerformClick()
+        End Using
+        Assert.True(mdlLoadSave.F_LoadBat(f.TabControl, used))
+        Assert.Equal("C:\索引.txt", f.Text_Index.Text)
     End Sub
+
+    ' Closes each modal window (message, file dialog) as it opens, as a user who dismisses it.
+    Private Class Dismisser
+        Implements IDisposable
+        Private ReadOnly t As New Timer With {.Interval = 50}
+        Public Sub New()
+            AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.Modal)?.Close()
+            t.Start()
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            t.Dispose()
+        End Sub
+    End Class
 
     <Fact>
     Public Sub TheUnsavedEditCheckSeesAnEdit()

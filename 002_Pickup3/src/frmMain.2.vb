@@ -160,7 +160,9 @@ Partial Public Class frmMain
             ClearControl()
             If Not F_LoadBat(TabControl, .FileName) Then
                 MessageBox.Show("指定したファイルは標準抽出設定ファイルではないため、開けません。" & vbCrLf & "標準抽出ユーティリティで作成したbatファイルを指定してください。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                ' The cleared form becomes the new baseline, so it is not reported as unsaved.
+                ' The cleared form becomes the new baseline, so it is not reported as unsaved, and
+                ' no file is in use, so an overwrite save asks for a name.
+                uwagaki = ""
                 keikoku = F_compare()
                 Exit Sub
             End If

@@ -70,7 +70,8 @@ Partial Public Class frmMain
 														MessageBoxButtons.OK, _
 														MessageBoxIcon.Warning)
 				' Rebaseline on the cleared screen so the failed load is not reported as unsaved
-				' changes; uwagaki keeps the previous file name.
+				' changes; no file is in use, so an overwrite save asks for a name.
+				uwagaki = ""
 				keikoku = mdlProcess.F_compare()
 				Exit Sub
 			End If
@@ -137,6 +138,7 @@ Partial Public Class frmMain
 														g_AppliTitle, _
 														MessageBoxButtons.OK, _
 														MessageBoxIcon.Warning)
+				uwagaki = ""
 				keikoku = mdlProcess.F_compare()
 				Exit Sub
 			End If
@@ -201,6 +203,7 @@ Partial Public Class frmMain
 														g_AppliTitle, _
 														MessageBoxButtons.OK, _
 														MessageBoxIcon.Warning)
+				uwagaki = ""
 				keikoku = mdlProcess.F_compare()
 				Exit Sub
 			End If
@@ -265,6 +268,7 @@ Partial Public Class frmMain
 														g_AppliTitle, _
 														MessageBoxButtons.OK, _
 														MessageBoxIcon.Warning)
+				uwagaki = ""
 				keikoku = mdlProcess.F_compare()
 				Exit Sub
 			End If
@@ -329,6 +333,7 @@ Partial Public Class frmMain
 														g_AppliTitle, _
 														MessageBoxButtons.OK, _
 														MessageBoxIcon.Warning)
+				uwagaki = ""
 				keikoku = mdlProcess.F_compare()
 				Exit Sub
 			End If

@@ -174,6 +174,7 @@ Module mdlOptionCommon
         End If
         tmpFolder = ""
         F_GetTempFile(g_DefaultTempPath & "ansitouni.tmp", tmpFolder)
+        F_DeleteFile(tmpFolder)
         Select Case intEncodeNo
             Case 0
                 ErrMessage = "ファイル検索やファイルアクセスに失敗しました。"
@@ -208,8 +209,8 @@ Module mdlOptionCommon
             Case 3, 4, 5, 6
                 If ConvMode = 1 Then
                     If CopyMode = True Then
-                        If CvtSjis2UnicodeFile(inFileName, outFileName) = False Then
-                            ErrMessage = "ANSIからUnicodeへの変換に失敗しました。"
+                        If F_CopyFile(inFileName, outFileName, True) = False Then
+                            ErrMessage = "ファイルがコピーできませんでした。"
                             Return False
                         End If
                         Return True
@@ -580,7 +581,7 @@ Module mdlOptionCommon
                 F_DeleteFile(strLongPath)
             End If
 
-            If shortLen = 0 Then
+            If shortLen = 0 Or shortLen > shortPath.Capacity Then
                 Return strLongPath
             End If
 
@@ -614,6 +615,7 @@ Module mdlOptionCommon
         If F_ExecutePerl(g_PerlPath, tmpFile, "", ErrMessage) = False Then
             Return False
         End If
+        Call F_DeleteFile(tmpFile)
 
         If F_ExistFile(outFileName, True) = False Then
             ErrMessage = "出力ファイルは作成されませんでした。"
@@ -1600,7 +1602,7 @@ PerlChecked:
 
         tmpFile0 = ""
         Call F_ChangeExtension(ParaFileName, "hr3", tmpFile0)
-        Call F_MoveFile(ParaFileName, tmpFile0)
+        Call F_CopyFile(ParaFileName, tmpFile0, True)
         ParaFileName = tmpFile0
 
         inFileName = F_GetDosShortPathName(inFileName)
@@ -1738,7 +1740,7 @@ PerlChecked:
         'ユニ宗則の変換
         Dim UnisokuTarget2 As String
         Dim RegExpObject As Object
-        Dim sr As StreamWriter
+        Dim sr As StreamWriter = Nothing
         F_DeleteFile(PerlFile)
 
         Try
@@ -1793,6 +1795,7 @@ PerlChecked:
             Return True
 
         Catch ex As Exception
+            If Not sr Is Nothing Then sr.Close()
             Return False
         End Try
 
@@ -2131,6 +2134,7 @@ PerlChecked:
             Dim objIE
             objIE = CreateObject("InternetExplorer.application")
             IEPath = objIE.path & "iexplore.exe"
+            objIE.Quit()
             F_MRComObject(objIE)
             objIE = Nothing
             If F_ExistFile(IEPath) = True Then
@@ -2173,7 +2177,7 @@ PerlChecked:
                 Case 0
                     BatFileName = TempFolder & "B2xmlb.bat"
                     Call F_DeleteFile(BatFileName)
-                    OutFileName = TempFolder & "BOOK\BOOK.ot1"
+                    OutFileName = TempFolder & ProjectName & "\" & ProjectName & ".ot1"
                     MessageUP = "基本変換"
                     If F_MakeB2xmlBatFile(ActivePerlPath, BatFileName, B2xmlPath, RunMode, XMLFileName, ProjectName, ErrMessage) = False Then
                         Return False
@@ -2181,7 +2185,7 @@ PerlChecked:
                 Case 1
                     BatFileName = TempFolder & "B2xmlc.bat"
                     Call F_DeleteFile(BatFileName)
-                    OutFileName = TempFolder & "BOOK\BOOK.txt"
+                    OutFileName = TempFolder & ProjectName & "\" & ProjectName & ".txt"
                     MessageUP = "追加変換"
                     If F_MakeB2xmlBatFile(ActivePerlPath, BatFileName, B2xmlPath, RunMode, XMLFileName, ProjectName, ErrMessage) = False Then
                         Return False
@@ -2189,7 +2193,7 @@ PerlChecked:
                 Case 2
                     BatFileName = TempFolder & "B2xmlbr.bat"
                     Call F_DeleteFile(BatFileName)
-                    OutFileName = TempFolder & "BOOK\BOOK.ot3"
+                    OutFileName = TempFolder & ProjectName & "\" & ProjectName & ".ot3"
                     MessageUP = "逆変換"
                     If F_MakeB2xmlBatFile(ActivePerlPath, BatFileName, B2xmlPath, RunMode, XMLFileName, ProjectName, ErrMessage) = False Then
                         Return False
@@ -2247,16 +2251,16 @@ PerlChecked:
                     Call F_WriteFile(BatFileName, (Com1 & Temp))
                 Case 1
                     '基本変換ファイル→追加変換
-                    Temp = """" & ProjectName & """" & " P2I " & """" & ProjectName & """" & " """ & ProjectName & "\" & ProjectName & ".ot1"""""
+                    Temp = """" & ProjectName & """" & " P2I " & """" & ProjectName & """" & " """ & ProjectName & "\" & ProjectName & ".ot1"""
                     Temp = Temp & " """ & ProjectName & "\" & ProjectName & ".txt"""
                     Call F_WriteFile(BatFileName, (Com1 & Temp))
                 Case 2
                     '追加変換ファイルから逆変換
-                    Temp = """" & ProjectName & """" & " P2E " & """" & ProjectName & """" & " """ & ProjectName & "\" & ProjectName & ".txt"""""
+                    Temp = """" & ProjectName & """" & " P2E " & """" & ProjectName & """" & " """ & ProjectName & "\" & ProjectName & ".txt"""
                     Temp = Temp & " """ & ProjectName & "\" & ProjectName & ".ot2"""
                     '複数行実行
                     Call F_WriteFile(BatFileName, (Com1 & Temp))
-                    Temp = """" & ProjectName & """" & " P1E " & """" & ProjectName & """" & " """ & ProjectName & "\" & ProjectName & ".ot2"""""
+                    Temp = """" & ProjectName & """" & " P1E " & """" & ProjectName & """" & " """ & ProjectName & "\" & ProjectName & ".ot2"""
                     Temp = Temp & " """ & ProjectName & "\" & ProjectName & ".ot3"""
                     '複数行実行
                     Call F_WriteFile(BatFileName, (Com1 & Temp))
