@@ -6,14 +6,9 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
 
-#Region "wnp"
-	'保存前または呼び出し元のデータ
-	'補正用データ（使用中ファイル名）
-#End Region
-
 	''使用中ファイル名クリックでデータ呼び出し
 	Private Sub UsedFile1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UsedFile1.Click
-		Dim sFile1 As String = My.Settings.UseFile1
+		Dim sFile As String = My.Settings.UseFile1
 
 		' keikoku holds the F_compare() snapshot taken after the last load, so any difference
 		' means edits that have not been saved.
@@ -43,9 +38,9 @@ Partial Public Class frmMain
 		' This runs before the file checks, so a missing or invalid file still leaves the settings
 		' empty.
 		Call ClearControl() '設定内容初期化
-		If mdlOptionCommon.F_ExistFile(sFile1, True) = False Then
+		If mdlOptionCommon.F_ExistFile(sFile, True) = False Then
 			'指定されたファイルが存在しない場合の警告
-			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile1) & "が見つかりません。" & vbCrLf & _
+			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile) & "が見つかりません。" & vbCrLf & _
 									"ファイル名の変更、移動、または削除された可能性があります。", _
 									g_AppliTitle, _
 									MessageBoxButtons.OK, _
@@ -53,16 +48,15 @@ Partial Public Class frmMain
 
 
 			'g_UsedFileListより削除
-			Dim ii As Integer = g_UsedFileList.Count - 1
 			' Menu item N maps to list index Count - N, newest entry last; with 5 entries
 			' UsedFile1 removes index 4. RemoveAt throws if the list holds fewer than N entries.
-			g_UsedFileList.RemoveAt(ii)
+			g_UsedFileList.RemoveAt(g_UsedFileList.Count - 1)
 
 			' The empty name is copied to uwagaki below, so after a missing file no file counts as
 			' in use.
-			sFile1 = ""
+			sFile = ""
 		Else
-			If mdlLoadSave.F_LoadBat(TabControl, sFile1) = False Then
+			If mdlLoadSave.F_LoadBat(TabControl, sFile) = False Then
 				MessageBox.Show("指定したファイルは標準抽出設定ファイルではないため、" & _
 														"開けません。" & vbCrLf & _
 														"標準抽出ユーティリティで作成したbatファイルを指定してください。", _
@@ -78,12 +72,12 @@ Partial Public Class frmMain
 			' The list is reordered only after a successful load, so a failed file keeps its
 			' place.
 			LoadMyData()
-			F_ViewData(sFile1)
-			F_UsedFile(sFile1, g_UsedFileList)
+			F_ViewData(sFile)
+			F_UsedFile(sFile, g_UsedFileList)
 		End If
 		SetMenu()	'SettingForm.SetMenu()単独では使用中ファイルの順番が変わる
 		'呼び出し元ファイル名の設定
-		uwagaki = sFile1
+		uwagaki = sFile
 
 		'描画が終わった後で	20110210
 		keikoku = mdlProcess.F_compare()
@@ -92,7 +86,7 @@ Partial Public Class frmMain
 	'使用中ファイル名クリックでデータ呼び出し
 	Private Sub UsedFile2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UsedFile2.Click
 		' Same flow as UsedFile1_Click; only the setting read and the list offset differ.
-		Dim sFile1 As String = My.Settings.UseFile2
+		Dim sFile As String = My.Settings.UseFile2
 
 		If keikoku <> mdlProcess.F_compare() Then
 			Dim Result As DialogResult
@@ -114,9 +108,9 @@ Partial Public Class frmMain
 		End If
 
 		Call ClearControl() '設定内容初期化
-		If mdlOptionCommon.F_ExistFile(sFile1, True) = False Then
+		If mdlOptionCommon.F_ExistFile(sFile, True) = False Then
 			'指定されたファイルが存在しない場合の警告
-			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile1) & "が見つかりません。" & vbCrLf & _
+			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile) & "が見つかりません。" & vbCrLf & _
 									"ファイル名の変更、移動、または削除された可能性があります。", _
 									g_AppliTitle, _
 									MessageBoxButtons.OK, _
@@ -124,14 +118,13 @@ Partial Public Class frmMain
 
 
 			'g_UsedFileListより削除
-			Dim ii As Integer = g_UsedFileList.Count - 2
 			' UseFile2 is the second newest entry at Count - 2; with 5 entries this removes index
 			' 3.
-			g_UsedFileList.RemoveAt(ii)
+			g_UsedFileList.RemoveAt(g_UsedFileList.Count - 2)
 
-			sFile1 = ""
+			sFile = ""
 		Else
-			If mdlLoadSave.F_LoadBat(TabControl, sFile1) = False Then
+			If mdlLoadSave.F_LoadBat(TabControl, sFile) = False Then
 				MessageBox.Show("指定したファイルは標準抽出設定ファイルではないため、" & _
 														"開けません。" & vbCrLf & _
 														"標準抽出ユーティリティで作成したbatファイルを指定してください。", _
@@ -143,13 +136,13 @@ Partial Public Class frmMain
 				Exit Sub
 			End If
 			LoadMyData()
-			F_ViewData(sFile1)
-			F_UsedFile(sFile1, g_UsedFileList)
+			F_ViewData(sFile)
+			F_UsedFile(sFile, g_UsedFileList)
 		End If
 		SetMenu()	'SettingForm.SetMenu()単独では使用中ファイルの順番が変わる
 
 		'呼び出し元ファイル名の設定
-		uwagaki = sFile1
+		uwagaki = sFile
 
 		'描画が終わった後で	20110210
 		keikoku = mdlProcess.F_compare()
@@ -158,7 +151,7 @@ Partial Public Class frmMain
 	'使用中ファイル名クリックでデータ呼び出し
 	Private Sub UsedFile3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UsedFile3.Click
 		' Same flow as UsedFile1_Click, reading UseFile3.
-		Dim sFile1 As String = My.Settings.UseFile3
+		Dim sFile As String = My.Settings.UseFile3
 
 		If keikoku <> mdlProcess.F_compare() Then
 			Dim Result As DialogResult
@@ -180,9 +173,9 @@ Partial Public Class frmMain
 		End If
 
 		Call ClearControl() '設定内容初期化
-		If mdlOptionCommon.F_ExistFile(sFile1, True) = False Then
+		If mdlOptionCommon.F_ExistFile(sFile, True) = False Then
 			'指定されたファイルが存在しない場合の警告
-			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile1) & "が見つかりません。" & vbCrLf & _
+			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile) & "が見つかりません。" & vbCrLf & _
 									"ファイル名の変更、移動、または削除された可能性があります。", _
 									g_AppliTitle, _
 									MessageBoxButtons.OK, _
@@ -190,13 +183,12 @@ Partial Public Class frmMain
 
 
 			'g_UsedFileListより削除
-			Dim ii As Integer = g_UsedFileList.Count - 3
 			' Count - 3; with exactly 3 entries this removes index 0, the oldest.
-			g_UsedFileList.RemoveAt(ii)
+			g_UsedFileList.RemoveAt(g_UsedFileList.Count - 3)
 
-			sFile1 = ""
+			sFile = ""
 		Else
-			If mdlLoadSave.F_LoadBat(TabControl, sFile1) = False Then
+			If mdlLoadSave.F_LoadBat(TabControl, sFile) = False Then
 				MessageBox.Show("指定したファイルは標準抽出設定ファイルではないため、" & _
 														"開けません。" & vbCrLf & _
 														"標準抽出ユーティリティで作成したbatファイルを指定してください。", _
@@ -208,13 +200,13 @@ Partial Public Class frmMain
 				Exit Sub
 			End If
 			LoadMyData()
-			F_ViewData(sFile1)
-			F_UsedFile(sFile1, g_UsedFileList)
+			F_ViewData(sFile)
+			F_UsedFile(sFile, g_UsedFileList)
 		End If
 		SetMenu()	'SettingForm.SetMenu()単独では使用中ファイルの順番が変わる
 
 		'呼び出し元ファイル名の設定
-		uwagaki = sFile1
+		uwagaki = sFile
 
 		'描画が終わった後で	20110210
 		keikoku = mdlProcess.F_compare()
@@ -223,7 +215,7 @@ Partial Public Class frmMain
 	'使用中ファイル名クリックでデータ呼び出し
 	Private Sub UsedFile4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UsedFile4.Click
 		' Same flow as UsedFile1_Click, reading UseFile4.
-		Dim sFile1 As String = My.Settings.UseFile4
+		Dim sFile As String = My.Settings.UseFile4
 
 		If keikoku <> mdlProcess.F_compare() Then
 			Dim Result As DialogResult
@@ -245,9 +237,9 @@ Partial Public Class frmMain
 		End If
 
 		Call ClearControl() '設定内容初期化
-		If mdlOptionCommon.F_ExistFile(sFile1, True) = False Then
+		If mdlOptionCommon.F_ExistFile(sFile, True) = False Then
 			'指定されたファイルが存在しない場合の警告
-			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile1) & "が見つかりません。" & vbCrLf & _
+			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile) & "が見つかりません。" & vbCrLf & _
 									"ファイル名の変更、移動、または削除された可能性があります。", _
 									g_AppliTitle, _
 									MessageBoxButtons.OK, _
@@ -255,13 +247,12 @@ Partial Public Class frmMain
 
 
 			'g_UsedFileListより削除
-			Dim ii As Integer = g_UsedFileList.Count - 4
 			' Count - 4 needs at least four entries in the list.
-			g_UsedFileList.RemoveAt(ii)
+			g_UsedFileList.RemoveAt(g_UsedFileList.Count - 4)
 
-			sFile1 = ""
+			sFile = ""
 		Else
-			If mdlLoadSave.F_LoadBat(TabControl, sFile1) = False Then
+			If mdlLoadSave.F_LoadBat(TabControl, sFile) = False Then
 				MessageBox.Show("指定したファイルは標準抽出設定ファイルではないため、" & _
 														"開けません。" & vbCrLf & _
 														"標準抽出ユーティリティで作成したbatファイルを指定してください。", _
@@ -273,13 +264,13 @@ Partial Public Class frmMain
 				Exit Sub
 			End If
 			LoadMyData()
-			F_ViewData(sFile1)
-			F_UsedFile(sFile1, g_UsedFileList)
+			F_ViewData(sFile)
+			F_UsedFile(sFile, g_UsedFileList)
 		End If
 		SetMenu()	'SettingForm.SetMenu()単独では使用中ファイルの順番が変わる
 
 		'呼び出し元ファイル名の設定
-		uwagaki = sFile1
+		uwagaki = sFile
 
 		'描画が終わった後で	20110210
 		keikoku = mdlProcess.F_compare()
@@ -288,7 +279,7 @@ Partial Public Class frmMain
 	'使用中ファイル名クリックでデータ呼び出し
 	Private Sub UsedFile5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UsedFile5.Click
 		' Same flow as UsedFile1_Click, reading UseFile5.
-		Dim sFile1 As String = My.Settings.UseFile5
+		Dim sFile As String = My.Settings.UseFile5
 
 		If keikoku <> mdlProcess.F_compare() Then
 			Dim Result As DialogResult
@@ -310,9 +301,9 @@ Partial Public Class frmMain
 		End If
 
 		Call ClearControl() '設定内容初期化
-		If mdlOptionCommon.F_ExistFile(sFile1, True) = False Then
+		If mdlOptionCommon.F_ExistFile(sFile, True) = False Then
 			'指定されたファイルが存在しない場合の警告
-			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile1) & "が見つかりません。" & vbCrLf & _
+			MessageBox.Show(mdlOptionCommon.F_GetFileName(sFile) & "が見つかりません。" & vbCrLf & _
 									"ファイル名の変更、移動、または削除された可能性があります。", _
 									g_AppliTitle, _
 									MessageBoxButtons.OK, _
@@ -320,13 +311,12 @@ Partial Public Class frmMain
 
 
 			'g_UsedFileListより削除
-			Dim ii As Integer = g_UsedFileList.Count - 5
 			' Count - 5 needs at least five entries; with 5 it removes index 0.
-			g_UsedFileList.RemoveAt(ii)
+			g_UsedFileList.RemoveAt(g_UsedFileList.Count - 5)
 
-			sFile1 = ""
+			sFile = ""
 		Else
-			If mdlLoadSave.F_LoadBat(TabControl, sFile1) = False Then
+			If mdlLoadSave.F_LoadBat(TabControl, sFile) = False Then
 				MessageBox.Show("指定したファイルは標準抽出設定ファイルではないため、" & _
 														"開けません。" & vbCrLf & _
 														"標準抽出ユーティリティで作成したbatファイルを指定してください。", _
@@ -338,13 +328,13 @@ Partial Public Class frmMain
 				Exit Sub
 			End If
 			LoadMyData()
-			F_ViewData(sFile1)
-			F_UsedFile(sFile1, g_UsedFileList)
+			F_ViewData(sFile)
+			F_UsedFile(sFile, g_UsedFileList)
 		End If
 		SetMenu()	'SettingForm.SetMenu()単独では使用中ファイルの順番が変わる
 
 		'呼び出し元ファイル名の設定
-		uwagaki = sFile1
+		uwagaki = sFile
 
 		'描画が終わった後で	20110210
 		keikoku = mdlProcess.F_compare()

@@ -43,8 +43,8 @@ Partial Public Class frmMain
     ''' Dim at class level declares a Private field. Both strings start as Nothing rather than an
     ''' empty string, so callers must allow for Nothing.
     ''' </summary>
-    Dim keikoku As String
-    Dim uwagaki As String
+    Dim keikoku As String '保存前または呼び出し元のデータ
+    Dim uwagaki As String '補正用データ（使用中ファイル名）
     Private objMutex As System.Threading.Mutex
 
     ''' <summary>
