@@ -407,12 +407,12 @@ Partial Public Class frmMain3
         End If
 
         '0〜9と、バックスペースキー以外の時はイベントをキャンセルする
+        ' Only keys typed into the box are filtered. The check allows the digits 0 to 9 and
+        ' backspace.
         If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> vbBack Then
 
             'イベントをキャンセルする
             MessageBox.Show("数字以外は入力できません。", g_AppliTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ' Only keys typed into the box are filtered. The check allows the digits 0 to 9 and
-            ' backspace.
             e.Handled = True
 
         End If
@@ -447,7 +447,7 @@ Partial Public Class frmMain3
 
     End Sub
 
-    Private Sub CB_K_UseTable_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CB_UseTable.CheckedChanged
+    Private Sub CB_UseTable_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CB_UseTable.CheckedChanged
 
         ' The table button is usable only while CB_UseTable is checked.
         If CB_UseTable.Checked = False Then
@@ -503,7 +503,7 @@ Partial Public Class frmMain3
         F_LoadFormUseHashira(0, frmUseHashiraD)
 
         '別ウィンドウをモーダル表示
-        Dim MyResultD As DialogResult = frmUseHashiraD.ShowDialog
+        frmUseHashiraD.ShowDialog()
 
         'ダイアログボックスのリソースを破棄
         frmUseHashiraD.Dispose()
@@ -518,7 +518,7 @@ Partial Public Class frmMain3
         F_LoadFormUseHashira(1, frmUseHashiraD)
 
         '別ウィンドウをモーダル表示
-        Dim MyResultD As DialogResult = frmUseHashiraD.ShowDialog
+        frmUseHashiraD.ShowDialog()
 
         'ダイアログボックスのリソースを破棄
         frmUseHashiraD.Dispose()
@@ -587,7 +587,7 @@ Partial Public Class frmMain3
         Dim frmBefReplaceD As New frmBefReplace
 
         '別ウィンドウをモーダル表示
-        Dim MyResult As DialogResult = frmBefReplaceD.ShowDialog
+        frmBefReplaceD.ShowDialog()
 
         'ダイアログボックスのリソースを破棄
         frmBefReplaceD.Dispose()
@@ -686,7 +686,7 @@ Partial Public Class frmMain3
 
         Dim l_Moji As String = "【柱文字】"
         ' Only the _Before preview boxes are written here, each with the whole combined line. The
-        ' _After boxes keep whatever F_SetPreview last put in them.
+        ' _After boxes are not written.
         Dim fKisuBefore As String = ""
         Dim fGusuBefore As String = ""
         Dim fKisuAdBefore As String = ""
@@ -717,12 +717,12 @@ Partial Public Class frmMain3
         'ADD柱文字前XXXXXXXADD柱文字における柱文字部分の文字列置き換え後文字列ADD柱文字後
         If g_HashiraDataMain.HSR_AddHashiraString.P_CB_AddHashiraString = True Then
             '柱を追加する置き換えを行う場合
+            ' This branch needs all three flags: before-replace, delete-between and
+            ' before-set. F_SetPreview checks only P_CB_AddHashiraBeforeSet, so the two
+            ' previews can take different branches for the same data.
             If g_HashiraDataMain.HSR_BefTableValue.P_CB_BeforeReplace = True And g_HashiraDataMain.HSR_BefTableValue.P_CB_BefRepBetweenDelete = True And g_HashiraDataMain.HSR_AddHashiraString.P_CB_AddHashiraBeforeSet = True Then
                 '柱を追加する置き換え後の文字列を設定している場合 
                 fKisuAdBefore = g_HashiraDataMain.HSR_BefTableValue.P_TB_BefRepStartChara1 & TB_K_AddBefore.Text
-                ' This branch needs all three flags: before-replace, delete-between and
-                ' before-set. F_SetPreview checks only P_CB_AddHashiraBeforeSet, so the two
-                ' previews can take different branches for the same data.
                 fKisuAdAfter = TB_K_AddAfter.Text & g_HashiraDataMain.HSR_BefTableValue.P_TB_BefRepEndChara1
                 If g_HashiraDataMain.HSR_BefTableValue.P_CB_BefRepSameKIGU = True Then
                     fGusuAdBefore = g_HashiraDataMain.HSR_BefTableValue.P_TB_BefRepStartChara1 & TB_G_AddBefore.Text

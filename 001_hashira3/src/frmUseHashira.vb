@@ -39,10 +39,8 @@ Public Class frmUseHashira
             Dim WK_MOJI As String
             Dim WK_Jyoken As Boolean
             Dim WK_JyokenPage As String
-            Dim WK_MojiFlg As Boolean
 
             WK_MOJI = ""
-            WK_MojiFlg = False
             WK_JyokenPage = ""
 
             With Me

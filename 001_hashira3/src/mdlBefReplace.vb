@@ -70,26 +70,20 @@ Module mdlBefReplace
                 End If
 
                 'エラーチェック
-                Dim TableChke As Long
                 Dim TableCheckFile As String
-                TableChke = 0
                 TableCheckFile = ""
                 mdlOptionCommon.F_GetTempFile(mdlOptionCommon.g_DefaultTempPath & "TempTableCheck.txt", TableCheckFile)
-                TableChke = mdlOptionCommon.F_CheckTable3(TableCheckFile, BefTableValue.P_TB_BefRepUseTableName, mdlOptionCommon.g_DefaultTempPath, True)
-                If TableChke > 0 Then
+                If mdlOptionCommon.F_CheckTable3(TableCheckFile, BefTableValue.P_TB_BefRepUseTableName, mdlOptionCommon.g_DefaultTempPath, True) > 0 Then
                     ErrMessage = "変換テーブルにエラーがあるため、実行できません。"
                     Return False
                 End If
 
                 '変換テーブルから置換用Perlを生成
                 Dim PerlFile As String
-                Dim retb As Boolean
-                retb = False
                 PerlFile = ""
                 mdlOptionCommon.F_GetTempFile(mdlOptionCommon.g_DefaultTempPath & "TempFile.pl", PerlFile)
                 mdlOptionCommon.F_ChangeExtension(PerlFile, "pl", PerlFile)
-                retb = F_MakePerlFromTable(InFile, DeleteEndFile, PerlFile, BefTableValue.P_TB_BefRepUseTableName)
-                If retb = False Then
+                If F_MakePerlFromTable(InFile, DeleteEndFile, PerlFile, BefTableValue.P_TB_BefRepUseTableName) = False Then
                     ErrMessage = "変換テーブルからの実行ファイル生成でエラーとなりました。"
                     Return False
                 End If
@@ -397,10 +391,10 @@ Module mdlBefReplace
         Dim BonkomojiFlgCount As Integer
         Dim BonkomojiSpritFlg As Boolean
         Dim BonkomojiKaishiFlg As Integer
-        Dim OneObj2 As String
+        Dim OneChara As String
         Dim DayTime As String = ""
         Dim OneObj3 As New mdlHashira.T_TableList
-        Dim TempFileInit2 As Integer
+        Dim cnt_k As Integer
         Dim FileTempName As String
         FileTempName = ""
         mdlOptionCommon.F_GetTempFile(mdlOptionCommon.g_DefaultTempPath & "TempFile.txt", FileTempName)
@@ -431,9 +425,9 @@ Module mdlBefReplace
                             BonkomojiKaishiFlg = 0
                             BonkomojiSpritFlg = False
                             If BonkomojiFlgCount = 0 And Mid(tmpstr, 1, 1) = """" Then
-                                For TempFileInit2 = 1 To Len(tmpstr)
-                                    OneObj2 = Mid(tmpstr, TempFileInit2, 1)
-                                    If OneObj2 = """" Then
+                                For cnt_k = 1 To Len(tmpstr)
+                                    OneChara = Mid(tmpstr, cnt_k, 1)
+                                    If OneChara = """" Then
                                         BonkomojiKaishiFlg += 1
                                     Else
                                         If (BonkomojiKaishiFlg Mod 2) = 1 Then
@@ -461,9 +455,9 @@ Module mdlBefReplace
                             BonkomojiKaishiFlg = 0
                             BonkomojiSpritFlg = False
                             If BonkomojiFlgCount = 1 And Right(tmpstr, 1) = """" Then
-                                For TempFileInit2 = Len(tmpstr) To 1 Step -1
-                                    OneObj2 = Mid(tmpstr, TempFileInit2, 1)
-                                    If OneObj2 = """" Then
+                                For cnt_k = Len(tmpstr) To 1 Step -1
+                                    OneChara = Mid(tmpstr, cnt_k, 1)
+                                    If OneChara = """" Then
                                         BonkomojiKaishiFlg += 1
                                     Else
                                         If (BonkomojiKaishiFlg Mod 2) = 1 Then
@@ -826,14 +820,14 @@ Module mdlBefReplace
                                          ) As Integer
         Dim cnt As Integer = 1
         Dim cntStr As Integer = Len(CountStr)
-        Dim cntInit As Integer = 0
+        Dim cntMatch As Integer = 0
 
         Do
 
             cnt = InStr(cnt, MotoStr, CountStr)
             If cnt > 0 Then
                 cnt = cnt + cntStr
-                cntInit += 1
+                cntMatch += 1
             End If
 
             If cnt = 0 Then
@@ -842,7 +836,7 @@ Module mdlBefReplace
         Loop
 
 
-        Return cntInit
+        Return cntMatch
 
     End Function
 

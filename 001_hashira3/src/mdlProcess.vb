@@ -170,7 +170,7 @@ Module mdlProcess
     Public Function F_CompFile(ByVal file1 As String, ByVal file2 As String, ByRef kekka As String) As Boolean   '2009.06.11
         Dim TempFile1 As String
         Dim TempFile2 As String
-        Dim Temp As String
+        Dim ConvErrMessage As String
         Dim List1 As ArrayList
         Dim List2 As ArrayList
         Dim max As Integer
@@ -179,7 +179,7 @@ Module mdlProcess
 
         TempFile1 = ""
         TempFile2 = ""
-        Temp = ""
+        ConvErrMessage = ""
         List1 = New ArrayList
         List2 = New ArrayList
         max = 0
@@ -191,8 +191,8 @@ Module mdlProcess
         Call F_GetTempFile(g_DefaultTempPath & "TempComp2.txt", TempFile2)
 
         ' A failure here returns False before anything is written to kekka.
-        If F_CodeConvert(file1, TempFile1, 2, True, Temp) = False Then Return False
-        If F_CodeConvert(file2, TempFile2, 2, True, Temp) = False Then Return False
+        If F_CodeConvert(file1, TempFile1, 2, True, ConvErrMessage) = False Then Return False
+        If F_CodeConvert(file2, TempFile2, 2, True, ConvErrMessage) = False Then Return False
         If F_OpenReadFile(TempFile1, List1) = False Then Return False
         If F_OpenReadFile(TempFile2, List2) = False Then Return False
         Call F_DeleteFile(TempFile1, True)
@@ -200,10 +200,8 @@ Module mdlProcess
 
         If List1.Count >= List2.Count Then
             max = List1.Count
-            Dim ii As Integer
             Dim kensu As Integer
             Dim t_cnt As Integer
-            ii = 0
             kensu = List1.Count - List2.Count
             For t_cnt = 0 To kensu - 1
                 List2.Add("")
@@ -211,10 +209,8 @@ Module mdlProcess
 
         ElseIf List1.Count < List2.Count Then
             max = List2.Count
-            Dim jj As Integer
             Dim kensu As Integer
             Dim t_cnt As Integer
-            jj = 0
             kensu = List2.Count - List1.Count
             For t_cnt = 0 To kensu - 1
                 List1.Add("")
@@ -290,8 +286,7 @@ Module mdlProcess
         HashiraData.HSR_KaishiTanPage = True        '開始丹
         HashiraData.HSR_KaishiNombre = "-1"              '開始乗数
         HashiraData.HSR_KiGuSamePage = False        '奇数・偶数ページとも同じ設定を使用
-        ' A new parameter object is created each time, so the record no longer shares it with any
-        ' object it referred to before.
+        ' A new value resets every field of the parameter record to its default.
         HashiraData.HSR_KisuPara = New T_KG_ParaName    '奇数頁設定パラメータクラス
         ' "全ての行の" and "全ての" are the exact strings F_CheckErrHashiraFile compares against to skip
         ' the condition and count checks. These defaults and those checks must change together.

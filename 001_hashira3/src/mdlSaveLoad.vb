@@ -35,11 +35,11 @@ Module mdlSaveLoad
                     g_ParaFileList.Add(Mid(LoadSplit(1), 4, Len(LoadSplit(1)) - 4))
                     ' IDCnt is a Short, so counting past 32767 matches overflows and makes the
                     ' load return False.
-                    IDCnt = CShort(IDCnt + 1S)
+                    IDCnt += 1S
                 ElseIf InStr(1, textline, "hashira3.pl") > 0 Then
                     LoadSplit = Split(textline, "hashira3.pl")
                     g_ParaFileList.Add(Mid(LoadSplit(1), 4, Len(LoadSplit(1)) - 4))
-                    IDCnt = CShort(IDCnt + 1S)
+                    IDCnt += 1S
                 End If
 
                 textline = sr.ReadLine()
@@ -73,12 +73,12 @@ Module mdlSaveLoad
         Dim stm As StreamWriter
         stm = New StreamWriter(filename, False, System.Text.Encoding.Default)
 
-        Dim kisuName As String
-        Dim gusuName As String
+        Dim outName As String
+        Dim tableName As String
 
 
-        kisuName = ""
-        gusuName = ""
+        outName = ""
+        tableName = ""
 
         If g_ParaFileList.Count <> 0 Then
             'パラメータファイル毎のループ
@@ -94,27 +94,27 @@ Module mdlSaveLoad
                     Dim sr As StreamReader
                     Dim textline As String
                     Dim HSRSplit() As String '設定ファイルの項目分割用
-                    sr = New StreamReader(g_ParaFileList(i).ToString, System.Text.Encoding.Default)
+                    sr = New StreamReader(g_ParaFileList(i), System.Text.Encoding.Default)
 
                     'ファイル読み込み
                     textline = sr.ReadLine()
                     While (Not textline Is Nothing)
 
                         HSRSplit = Split(textline, gc_Tab) '設定ファイルの項目分割を行う
-                        ' H3 comes before H10 in files written by F_HsrSavePara3, so kisuName
+                        ' H3 comes before H10 in files written by F_HsrSavePara3, so outName
                         ' already holds this file's output name when H10 is reached.
                         If Left(textline, 2) = "H3" Then
-                            kisuName = HSRSplit(1)
+                            outName = HSRSplit(1)
                         ElseIf Left(textline, 3) = "H10" Then
                             ' The extra steps are written only when H10 field 1 is "1" and field 2
                             ' is not empty. Field 2 is where F_HsrSavePara3 stores the odd-side
                             ' table.
                             If HSRSplit(1) = "1" Then
-                                gusuName = HSRSplit(2)
-                                If gusuName <> "" Then
+                                tableName = HSRSplit(2)
+                                If tableName <> "" Then
 
                                     stm.WriteLine(g_PerlPath & " """ & Application.StartupPath & "\replace3.pl""" & " """ & g_ParaFileList(i) & """")
-                                    stm.WriteLine(g_PerlPath & " """ & Application.StartupPath & "\sub.pl""" & " """ & kisuName & """")
+                                    stm.WriteLine(g_PerlPath & " """ & Application.StartupPath & "\sub.pl""" & " """ & outName & """")
                                     stm.WriteLine("del """ & Application.StartupPath & "\temp.txt""")
                                     stm.WriteLine("del """ & Application.StartupPath & "\sub.pl""")
 
@@ -143,8 +143,8 @@ Module mdlSaveLoad
     ''' left partly loaded.
     ''' </summary>
     Public Function F_HsrLoadPara3(ByVal loadfilename As String, ByRef HashiraData As T_PARAData) As Boolean
-        Dim linedata As String
-        linedata = ""
+        Dim ErrMessage As String
+        ErrMessage = ""
 
         If Not System.IO.File.Exists(loadfilename) Then
             Return False
@@ -163,13 +163,13 @@ Module mdlSaveLoad
 
         Dim linea As String
         Dim lineSp() As String '設定ファイルの項目分割用
-        Dim FileVersion As Boolean = False '設定ファイルのバージョン
+        Dim MessageView As Boolean = False
 
         Dim FromFileVersion As String
         FromFileVersion = ""
 
         '設定ファイルバージョン取得
-        If F_GetHSRFileVersion(loadfilename, FromFileVersion, FileVersion) = False Then
+        If F_GetHSRFileVersion(loadfilename, FromFileVersion, MessageView) = False Then
             ' This fallback joins Minor and Build with no dot between them. Major 3, Minor 1,
             ' Build 4 gives "3.14", which CDbl below reads as 3.14.
             FromFileVersion = My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & My.Application.Info.Version.Build
@@ -266,7 +266,7 @@ Module mdlSaveLoad
                             End If
                             ' The count is kept only when F_CheckHanSuuji accepts it. Otherwise it
                             ' is left blank.
-                            If F_CheckHanSuuji(lineSp(6), linedata) = True Then
+                            If F_CheckHanSuuji(lineSp(6), ErrMessage) = True Then
                                 HashiraData.HSR_KisuPara.P_TB_Count = lineSp(6)
                             Else
                                 HashiraData.HSR_KisuPara.P_TB_Count = ""
@@ -421,7 +421,7 @@ Module mdlSaveLoad
                             Else
                                 HashiraData.HSR_GusuPara.P_Cmb_Range = "全ての"
                             End If
-                            If F_CheckHanSuuji(lineSp(6), linedata) = True Then
+                            If F_CheckHanSuuji(lineSp(6), ErrMessage) = True Then
                                 HashiraData.HSR_GusuPara.P_TB_Count = lineSp(6)
                             Else
                                 HashiraData.HSR_GusuPara.P_TB_Count = ""
