@@ -91,7 +91,7 @@ Module mdlOptionCommon
         'KeyName：設定するデータのキー名                
         'setValue：設定する値
         Try
-            Dim returnCode As UInteger = IniApi.WritePrivateProfileString(SectionName, KeyName, setValue, IniFileName)
+            IniApi.WritePrivateProfileString(SectionName, KeyName, setValue, IniFileName)
             Return True
         Catch ex As Exception
             Return False
@@ -101,8 +101,8 @@ Module mdlOptionCommon
 #End Region
 #Region "ファイルのエンコードの取得、コードの変換"
     Public Function F_GetFileEncodeNo(ByVal FileName As String, ByRef EncodeNo As Integer, ByRef ErrMessage As String) As Boolean
-        Dim SjisText As String
-        Dim UnicodeText As String
+        Dim Utf8Text As String
+        Dim AnsiText As String
 
         '引数チェック
         If F_ExistFile(FileName, True) = False Then
@@ -116,10 +116,10 @@ Module mdlOptionCommon
                 EncodeNo = GetEncodingType2(FileName)
                 If EncodeNo = 6 Then
                     Try
-                        SjisText = My.Computer.FileSystem.ReadAllText(FileName, System.Text.Encoding.UTF8)
-                        UnicodeText = My.Computer.FileSystem.ReadAllText(FileName, System.Text.Encoding.Default)
+                        Utf8Text = My.Computer.FileSystem.ReadAllText(FileName, System.Text.Encoding.UTF8)
+                        AnsiText = My.Computer.FileSystem.ReadAllText(FileName, System.Text.Encoding.Default)
 
-                        If SjisText = UnicodeText Then
+                        If Utf8Text = AnsiText Then
                             EncodeNo = 2
                         End If
                     Catch ex As Exception
@@ -141,7 +141,7 @@ Module mdlOptionCommon
         'CopyMode・・・変換対象時にコピーさせるフラグ
 
         Dim intEncodeNo As Integer
-        Dim tmpFolder As String
+        Dim tmpFile As String
 
         '引数チェック
         If F_ExistFile(inFileName, True) = False Then
@@ -172,9 +172,9 @@ Module mdlOptionCommon
         If F_GetFileEncodeNo(inFileName, intEncodeNo, ErrMessage) = False Then
             Return False
         End If
-        tmpFolder = ""
-        F_GetTempFile(g_DefaultTempPath & "ansitouni.tmp", tmpFolder)
-        F_DeleteFile(tmpFolder)
+        tmpFile = ""
+        F_GetTempFile(g_DefaultTempPath & "ansitouni.tmp", tmpFile)
+        F_DeleteFile(tmpFile)
         Select Case intEncodeNo
             Case 0
                 ErrMessage = "ファイル検索やファイルアクセスに失敗しました。"
@@ -983,8 +983,8 @@ Module mdlOptionCommon
         Dim ipnt As Integer
         Dim folcnt As Integer
         Dim fileKeep As Boolean
-        Dim flofderExt() As String
-        Dim ext As String
+        Dim extList() As String
+        Dim foundFile As String
         ' ファイル一覧の取得
         Try
             'Arrayの初期化
@@ -992,17 +992,17 @@ Module mdlOptionCommon
             FileList.Clear()
             FolderList.Clear()
 
-            flofderExt = Extension.Split("/"c)
+            extList = Extension.Split("/"c)
 
-            For icnt = 0 To UBound(flofderExt)
-                If flofderExt(icnt) = "" Then
+            For icnt = 0 To UBound(extList)
+                If extList(icnt) = "" Then
                     ReturnArray = FileList
                     Return True
                 End If
 
-                For Each ext In Directory.GetFiles(InFolderName, flofderExt(icnt))
+                For Each foundFile In Directory.GetFiles(InFolderName, extList(icnt))
                     'ファイル名が返される
-                    FilePath = ext
+                    FilePath = foundFile
                     fileKeep = True
                     For ipnt = 0 To FileList.Count - 1         '拡張子ごとに重複がないかチェック
                         If FileList.Item(ipnt) = FilePath Then
@@ -1017,16 +1017,16 @@ Module mdlOptionCommon
             '↑↓眠気との闘いの果てに・・・（06・09・08）
             F_GetSubfolders(InFolderName, FolderList)
             For folcnt = 0 To FolderList.Count - 1
-                For icnt = 0 To UBound(flofderExt)
+                For icnt = 0 To UBound(extList)
 
-                    If flofderExt(icnt) = "" Then
+                    If extList(icnt) = "" Then
                         ReturnArray = FileList
                         Return True
                     End If
 
-                    For Each ext In Directory.GetFiles(FolderList.Item(folcnt), flofderExt(icnt))
+                    For Each foundFile In Directory.GetFiles(FolderList.Item(folcnt), extList(icnt))
                         'ファイル名が返される
-                        FilePath = ext
+                        FilePath = foundFile
                         fileKeep = True
                         For ipnt = 0 To FileList.Count - 1         '拡張子ごとに重複がないかチェック
                             If FileList.Item(ipnt) = FilePath Then
@@ -1959,19 +1959,19 @@ PerlChecked:
 
     Public Function F_PickUp3KomaPerl(ByVal PerlPath As String, ByVal inFileName As String, ByVal outFileName As String, ByVal KomaDelLine As Boolean, ByVal KomakanriFile As String, ByRef ErrMessage As String) As Boolean
         Dim argument As String
-        Dim tmpFile0 As String
-        Dim tmpFile1 As String
+        Dim tmpFolder As String
+        Dim ConvErrMessage As String
         Dim tmpFile2 As String
 
         ErrMessage = ""
-        tmpFile0 = ""
-        tmpFile1 = ""
+        tmpFolder = ""
+        ConvErrMessage = ""
         tmpFile2 = ""
-        F_GetTempFolder(g_DefaultTempPath, tmpFile0)
+        F_GetTempFolder(g_DefaultTempPath, tmpFolder)
 
         'コマ管理がMCD等ならば
         If LCase(F_GetFileExtension(KomakanriFile, False)) = "mcd" Or LCase(F_GetFileExtension(KomakanriFile, False)) = "mct" Then
-            tmpFile2 = tmpFile0 & "komatemp.sty"
+            tmpFile2 = tmpFolder & "komatemp.sty"
             If F_GetStyleFile(KomakanriFile, tmpFile2) = False Then
                 ErrMessage = "MC-B2ファイルからスタイルファイルを取得できませんでした。"
                 Return False
@@ -1981,10 +1981,10 @@ PerlChecked:
 
         'Styleファイルならば
         If LCase(F_GetFileExtension(KomakanriFile, False)) = "sty" Then
-            tmpFile2 = tmpFile0 & "StyleANSI.sty"
-            F_CodeConvert(KomakanriFile, tmpFile2, 2, True, tmpFile1)
+            tmpFile2 = tmpFolder & "StyleANSI.sty"
+            F_CodeConvert(KomakanriFile, tmpFile2, 2, True, ConvErrMessage)
             KomakanriFile = tmpFile2
-            tmpFile2 = tmpFile0 & "komatemp.txt"
+            tmpFile2 = tmpFolder & "komatemp.txt"
 
             argument = String.Concat(Chr(34), KomakanriFile, Chr(34), " ", Chr(34), tmpFile2, Chr(34))
             If F_ExecutePerl(PerlPath, Application.StartupPath & "\style.pl", argument, ErrMessage) = False Then
@@ -1994,8 +1994,8 @@ PerlChecked:
         End If
 
         'Ansi化して処理
-        tmpFile2 = tmpFile0 & "KanriANSI.txt"
-        F_CodeConvert(KomakanriFile, tmpFile2, 2, True, tmpFile1)
+        tmpFile2 = tmpFolder & "KanriANSI.txt"
+        F_CodeConvert(KomakanriFile, tmpFile2, 2, True, ConvErrMessage)
         KomakanriFile = tmpFile2
 
         inFileName = F_GetDosShortPathName(inFileName)
@@ -2327,12 +2327,10 @@ PerlChecked:
             End If
 
             If Temp Like "*=> { type => *, etag => *, paratype => * }," Then
-                Dim PMBName As String
                 Dim PMBTemp As String
                 Dim srpmb As StreamReader
 
-                PMBName = PMBFile
-                srpmb = New StreamReader(PMBName, System.Text.Encoding.Default)
+                srpmb = New StreamReader(PMBFile, System.Text.Encoding.Default)
                 PMBTemp = srpmb.ReadLine
                 Do While PMBTemp IsNot Nothing
                     'コメント行と空行以外を書き出す
