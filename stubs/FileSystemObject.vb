@@ -1,5 +1,5 @@
 ''' <summary>
-''' Stand-in for the COM class Scripting.FileSystemObject (Windows Script Runtime), which
+''' Stand-in for the COM class Scripting.FileSystemObject (Microsoft Scripting Runtime), which
 ''' F_GetFileLines makes with CreateObject: OpenTextFile(file, mode) and, of the stream it gives,
 ''' Line and Close. A file opened for appending (mode 8) stands after its last line, so Line is
 ''' the number of line feeds plus one; opened otherwise it stands at line 1. A missing file throws.

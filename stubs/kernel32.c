@@ -50,15 +50,15 @@ unsigned int GetPrivateProfileString(const char *section, const char *key, const
 /* Sets key=value in [section], adding the section or key when absent. */
 unsigned int WritePrivateProfileString(const char *section, const char *key, const char *value, const char *file)
 {
-    char path[4096], line[4096], name[4096], *out = NULL, *p, *eq;
+    char path[4096], line[4096], copy[4096], *out = NULL, *p, *eq;
     size_t len = 0;
     int in = 0, done = 0;
     FILE *f, *m = open_memstream(&out, &len);
     unix_path(file, path, sizeof path);
     f = fopen(path, "r");
     while (f && fgets(line, sizeof line, f)) {
-        strcpy(name, line);
-        p = trim(name);
+        strcpy(copy, line);
+        p = trim(copy);
         if (*p == '[') {
             if (in && !done) { fprintf(m, "%s=%s\r\n", key, value); done = 1; }
             in = strchr(p, ']') && (size_t)(strchr(p, ']') - p - 1) == strlen(section) && !strncmp(p + 1, section, strlen(section));
