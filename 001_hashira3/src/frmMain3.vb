@@ -310,7 +310,7 @@ Partial Public Class frmMain3
         g_HashiraDataMain.HSR_GusuPara.P_TB_AddAfter = TB_G_AddAfter.Text
         g_HashiraDataMain.HSR_GusuPara.P_TB_BetweenHashira = TB_G_BetweenHashira.Text ' ***V2.2.0.0追加
 
-        '表組み関連
+        '変換テーブル関連
         g_HashiraDataMain.HSR_TableCheck = CB_UseTable.Checked
 
     End Sub
@@ -390,7 +390,7 @@ Partial Public Class frmMain3
         TB_G_AddAfter.Text = g_HashiraDataMain.HSR_GusuPara.P_TB_AddAfter
         TB_G_BetweenHashira.Text = g_HashiraDataMain.HSR_GusuPara.P_TB_BetweenHashira ' ***V2.2.0.0追加
 
-        '表組み関連
+        '変換テーブル関連
         CB_UseTable.Checked = g_HashiraDataMain.HSR_TableCheck
         l_Loading = False
 

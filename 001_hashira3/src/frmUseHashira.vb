@@ -63,14 +63,14 @@ Public Class frmUseHashira
                 WK_JyokenPage = .TB_NiniSet_JyokenPage.Text
 
                 If Me.l_KGPage = 1 Then
-                    '起稿紙設定
+                    '奇数頁設定
                     g_HashiraDataMain.HSR_KisuPara.P_RBtn_UseHashira = WK_HD_KBN
                     g_HashiraDataMain.HSR_KisuPara.P_TB_UseHashiraNini = WK_MOJI
                     g_HashiraDataMain.HSR_KisuPara.P_CB_NiniSet_Jyoken = WK_Jyoken
                     g_HashiraDataMain.HSR_KisuPara.P_TB_NiniSet_JyokenPage = WK_JyokenPage
 
                 Else
-                    '校正刷り設定
+                    '偶数頁設定
                     g_HashiraDataMain.HSR_GusuPara.P_RBtn_UseHashira = WK_HD_KBN
                     g_HashiraDataMain.HSR_GusuPara.P_TB_UseHashiraNini = WK_MOJI
                     g_HashiraDataMain.HSR_GusuPara.P_CB_NiniSet_Jyoken = WK_Jyoken

@@ -14,7 +14,7 @@ Module mdlBefReplace
             mdlOptionCommon.F_GetTempFile(mdlOptionCommon.g_DefaultTempPath & "TempFile.txt", TempFile)
             DeleteEndFile = ""
             mdlOptionCommon.F_GetTempFile(mdlOptionCommon.g_DefaultTempPath & "TempFile.txt", DeleteEndFile)
-            '開始文字列から終了文字列までの間を削除はチェックボックスがGをしていれば
+            '開始文字列から終了文字列までの間を削除はチェックボックスがチェックされていれば
             If BefTableValue.P_CB_BefRepBetweenDelete = True Then
                 '１組の開始文字列と終了文字列が、指定されていなければエラーメッセージを返し終了する
                 If BefTableValue.P_TB_BefRepStartChara1 = "" And BefTableValue.P_TB_BefRepEndChara1 = "" And BefTableValue.P_TB_BefRepStartChara2 = "" And BefTableValue.P_TB_BefRepEndChara2 = "" Then

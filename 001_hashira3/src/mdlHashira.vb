@@ -56,7 +56,7 @@ Module mdlHashira
 	Public Structure T_BefReplace
 		'前処理変換を行うかどうか
 		Public P_CB_BeforeReplace As Boolean
-		'両前処理変換間の削除
+		'削除文字列範囲を削除する
 		Public P_CB_BefRepBetweenDelete As Boolean
 		'置換対象文字列１の開始文字
 		Public P_TB_BefRepStartChara1 As String
@@ -66,27 +66,27 @@ Module mdlHashira
 		Public P_TB_BefRepStartChara2 As String
 		'置換対象文字列２の終了文字
 		Public P_TB_BefRepEndChara2 As String
-		' 両気後グスを同じ置換とする
+		' 奇数・偶数ページとも同じ削除文字列範囲を使用する
 		Public P_CB_BefRepSameKIGU As Boolean
-		' 環境変数変換表を使用する
+		' 変換テーブルを使用する
 		Public P_CB_BefRepUseTable As Boolean
 		' 前処理変換表ファイル名
 		Public P_TB_BefRepUseTableName As String
 	End Structure
 	Public Structure T_AddHashiraString
-		' 両気後グス等間としても文字列を追加する
+		' 挿入した柱文字列の前後に文字列を再付加する
 		Public P_CB_AddHashiraString As Boolean
-		' 柱と柱の間と前処理間の削除を同じにする
+		' 入力ファイルの前処理の削除文字列範囲の文字を再付加する
 		Public P_CB_AddHashiraBeforeSet As Boolean
-		' 気の柱前置き文字列
+		' 奇数ページの柱前置き文字列
 		Public P_TB_K_AddHashiraStart As String
-		' 気の柱後置き文字列
+		' 奇数ページの柱後置き文字列
 		Public P_TB_K_AddHashiraEnd As String
-		' グスの柱前置き文字列
+		' 偶数ページの柱前置き文字列
 		Public P_TB_G_AddHashiraStart As String
-		' グスの柱後置き文字列
+		' 偶数ページの柱後置き文字列
 		Public P_TB_G_AddHashiraEnd As String
-		' 両気後グスを同じに置き換えを行う
+		' 奇数・偶数ページとも同じ文字列を使用する（全ページ時）
 		Public P_CB_AddHashiraSameKIGU As Boolean
 	End Structure
 
@@ -122,23 +122,23 @@ Module mdlHashira
 		'終わり
 		Public P_RBtn_AbstE As Boolean
 
-		' 前処理 入力後「 柱内を使う」
+		' 頁内で抽出した柱文字のみを使用する
 		Public P_CB_UseHashira As Boolean
-		' 入力後「 柱内を使う」 RadioButton の選択肢
+		' 頁内に抽出する柱文字がない場合の処理（RadioButton の選択肢）
 		Public P_RBtn_UseHashira As Integer
-		' 入力後「 柱(に）」配列(でも単発でもOK）
+		' その頁に柱文字として付加する固定文字列
 		Public P_TB_UseHashiraNini As String
 
 		'取り出し行数が２行以上のときに２行目以降を出力するかどうか
 		Public P_CB_NiniSet_Jyoken As Boolean
 		'取り出し行数が２行以上のときに２行目以降を出力するときの条件式
 		Public P_TB_NiniSet_JyokenPage As String
-		'気・後処理  行前後への追加文字列
+		'柱文字の前後に入れる文字列
 		Public P_TB_AddBefore As String
 		Public P_TB_AddAfter As String
-		' 行間の柱間文字列
+		' 柱文字と柱文字の間に入れる文字
 		Public P_TB_BetweenHashira As String
-		' 表を使用する前気・後グスの前置き文字列
+		' 変換テーブルファイル名
 		Public P_TB_UseTable As String
 	End Structure
 
@@ -151,7 +151,7 @@ Module mdlHashira
 	Public Structure T_PARAData
 		'前処理変換表
 		Public HSR_BefTableValue As T_BefReplace
-		' 両気後グス追加文字設定
+		' 柱文字列の再付加
 		Public HSR_AddHashiraString As T_AddHashiraString
 
 		'入力テキストファイル
@@ -170,30 +170,30 @@ Module mdlHashira
 		Public HSR_EvenPage As Boolean
 		'見開き単位
 		Public HSR_MihirakiPage As Boolean
-		'開始端からと終端より単位
+		'開始ページが単ページ
 		Public HSR_KaishiTanPage As Boolean
 		'開始ページ数
 		Public HSR_KaishiNombre As String
 
 
-		' 気後グス等と両気後グスを同じにする
+		' 奇数・偶数ページとも同じ設定を使用
 		Public HSR_KiGuSamePage As Boolean
 
-		' 気
+		' 奇数頁設定
 		Public HSR_KisuPara As T_KG_ParaName
-		' グス
+		' 偶数頁設定
 		Public HSR_GusuPara As T_KG_ParaName
 
 		' 置き換え表を使う
 		Public HSR_TableCheck As Boolean
-		' 両気後グスを同じにする
+		' 奇数・偶数ページとも同じテーブルを使用する
 		Public HSR_KiGuSameTable As Boolean
 		' 柱内だけを変換
 		Public HSR_KankyoTable_HashiraNomi As Boolean
-		' 気後の範囲を柱後までとする
+		' 奇数ページの場合は先に処理を行う
 		Public HSR_KankyoTable_KisuPageSaki As Boolean
 
-		' 環境変数変換表ファイル名
+		' 変換テーブルファイル名
 		Public HSR_AllTableName As String
 	End Structure
 

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Module mdlProcess
-    '    Program Name :　適用時ユーティリティ
+    '    Program Name :　柱抽出ユーティリティ
     '    File Name    :　mdlPorocess.bas
     '    Outline      :
     '
@@ -283,8 +283,8 @@ Module mdlProcess
         HashiraData.HSR_OddPage = False             '奇数頁のみ
         HashiraData.HSR_EvenPage = False           '偶数頁のみ
         HashiraData.HSR_MihirakiPage = True        '見開きページ単位
-        HashiraData.HSR_KaishiTanPage = True        '開始丹
-        HashiraData.HSR_KaishiNombre = "-1"              '開始乗数
+        HashiraData.HSR_KaishiTanPage = True        '開始ページが単ページ
+        HashiraData.HSR_KaishiNombre = "-1"              '開始ノンブル
         HashiraData.HSR_KiGuSamePage = False        '奇数・偶数ページとも同じ設定を使用
         ' A new value resets every field of the parameter record to its default.
         HashiraData.HSR_KisuPara = New T_KG_ParaName    '奇数頁設定パラメータクラス
@@ -338,7 +338,7 @@ Module mdlProcess
         HashiraData.HSR_AllTableName = ""                               '変換テーブル
         HashiraData.HSR_KiGuSameTable = False                           '奇数・偶数ページとも同じテーブルを使用している
         '2010.04.28                                        'v.1.06以降
-        HashiraData.HSR_KankyoTable_HashiraNomi = True      'テーブルはトビラのみに適用する
+        HashiraData.HSR_KankyoTable_HashiraNomi = True      'テーブルは柱内のみに適用する
         HashiraData.HSR_KankyoTable_KisuPageSaki = True     '奇数ページの場合は先に処理を行う
         '2010.04.28
         HashiraData.HSR_BefTableValue = New T_BefReplace    '前処理する項目
@@ -558,15 +558,15 @@ Module mdlProcess
             '　存在しない場合、処理ログファイル作成
             Call F_MakeFile(LogFile)
         End If
-        '処理ログを端に追記する。
+        '処理ログを出力先に複写する。
         Call F_CopyFile(templog, LogFile, True)
 
     End Sub
 
     '***********************************************************************************************************************
     '* サブ　　名：F_HashiraExe3
-    '* 機能　　　：コマンドライン指定のパラメータファイルを使用してたんのうでの実行を行うサブ
-    '*　　　　　　変換テーブルファイル名、偶数頁用変換テープルファイル名が指定されている場合はたんのうの処理で
+    '* 機能　　　：コマンドライン指定のパラメータファイルを使用してPerlでの実行を行うサブ
+    '*　　　　　　変換テーブルファイル名、偶数頁用変換テープルファイル名が指定されている場合はPerlの処理で
     '*　　　　　　該当部分にファイル名を挿入して実行する。
     '*　　　　　　処理終了後は入力ファイルのエンコードに合わせて出力する
     '* テーブル　：
@@ -664,7 +664,7 @@ Module mdlProcess
             'パラメータファイルを作成する。
             Call F_HsrSavePara3(TempPara, 1, HashiraData)
 
-            'たんのうの呼び出し
+            'Perlの呼び出し
             If Not F_Hashira3ExecutePerl2(g_PerlPath, TempInFile, TempOutFile, TempPara, TempKisuTableFile, TempGusuTableFile, ErrMessage) Then Return False
 
             'MCSの場合、HTMLコードタグを元に戻す処理を行う
@@ -784,7 +784,7 @@ Module mdlProcess
                 If F_CheckErrTable(HashiraData, ErrMessage) = False Then Return False
             End If
             '2020.04.09
-            '空白を含む行を削除するか置換を行う場合に変換テーブルまたは削除文字列範囲が選択されていない場合
+            '入力ファイルの前処理を行う場合に変換テーブルまたは削除文字列範囲が選択されていない場合
             If HashiraData.HSR_BefTableValue.P_CB_BeforeReplace = True Then
                 If F_CheckErrBefReplace(HashiraData, ErrMessage) = False Then Return False
             End If
@@ -844,7 +844,7 @@ Module mdlProcess
             tempfile = ""
             tempnewfolder = ""
             Call F_GetTempFolder(g_DefaultTempPath, tempnewfolder)
-            '戻り先に既存ファイルがある場合
+            '出力先に既存ファイルがある場合
             If F_ExistFile(HashiraData.HSR_OutFile, True) Then
                 'ファイルを一時フォルダに複写する
                 tempfile = tempnewfolder & F_GetFileName(HashiraData.HSR_OutFile)
@@ -989,7 +989,7 @@ Module mdlProcess
             Return False
         End If
         If HashiraData.HSR_BefTableValue.P_CB_BefRepBetweenDelete = True Then
-            '空白を含む行を削除するまたは置換設定の削除文字列範囲チェック
+            '前処理の削除文字列範囲チェック
             If HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara1 = "" And _
                     HashiraData.HSR_BefTableValue.P_TB_BefRepEndChara1 = "" And _
                     HashiraData.HSR_BefTableValue.P_TB_BefRepStartChara2 = "" And _
@@ -1014,7 +1014,7 @@ Module mdlProcess
             End If
         End If
         If HashiraData.HSR_BefTableValue.P_CB_BefRepUseTable = True Then
-            '空白を含む行を削除するまたは置換を使用する場合の変換テーブルチェック
+            '前処理で変換テーブルを使用する場合の変換テーブルチェック
             If F_ExistFile(HashiraData.HSR_BefTableValue.P_TB_BefRepUseTableName, True) = False Then
                 ErrMessage = "入力ファイルの前処理で指定されている変換テーブルが存在しないため、実行できません。"
                 Return False

@@ -402,7 +402,7 @@ Module mdlSaveLoad
                             havedata(14) = True
                             HashiraData.HSR_KaishiNombre = lineSp(1)
 
-                        Case "H15" '奇数と偶数の柱が同じページにある場合
+                        Case "H15" '奇数・偶数ページとも同じ設定を使用
                             havedata(15) = True
                             HashiraData.HSR_KiGuSamePage = CBool(lineSp(1))
 
@@ -497,7 +497,7 @@ Module mdlSaveLoad
                             ' reloaded file always gives True here.
                             HashiraData.HSR_KankyoTable_KisuPageSaki = CBool(lineSp(2))
 
-                        Case "H21" '用紙設定
+                        Case "H21" '奇数頁 柱文字のみ使用時の処理設定
                             havedata(21) = True
                             ' Only "1" or "2" is kept, and any other value, empty included, gives
                             ' 0. The page in field 4 is kept only when IsNumeric accepts it.
@@ -522,7 +522,7 @@ Module mdlSaveLoad
                             End If
 
 
-                        Case "H22" '用紙設定
+                        Case "H22" '偶数頁 柱文字のみ使用時の処理設定
                             havedata(22) = True
                             If lineSp(1) = "1" Or lineSp(1) = "2" Then
                                 HashiraData.HSR_GusuPara.P_RBtn_UseHashira = CInt(lineSp(1))
@@ -557,7 +557,7 @@ Module mdlSaveLoad
 
                         Case "H24" '前処理項目
 
-                            'P_CB_BefRepBetweenDelete-出発文字列 P_TB_BefRepStartChara-終了文字列 P_TB_BefRepEndChara に格納する
+                            'P_CB_BefRepBetweenDelete-開始文字列 P_TB_BefRepStartChara-終了文字列 P_TB_BefRepEndChara に格納する
                             havedata(24) = True
                             ' Unlike H23, this flag defaults to True, and only "false" turns it
                             ' off.
@@ -578,7 +578,7 @@ Module mdlSaveLoad
 
                         Case "H25" '前処理項目
 
-                            'P_CB_BefRepUseTable P_TB_BefRepUseTableName に格約する
+                            'P_CB_BefRepUseTable P_TB_BefRepUseTableName に格納する
                             havedata(25) = True
                             If LCase(lineSp(1)) = LCase("True") Then
                                 HashiraData.HSR_BefTableValue.P_CB_BefRepUseTable = True

@@ -33,12 +33,12 @@ Module mdlOptionCommon
     'ドキュメントからの書式取得
     Public Declare Function GetStyFromDocument Lib "MorXmlApi.dll" (ByVal pDocPath As String, ByVal pStyPath As String) As Boolean
 
-    'Long型をShort型にする宣言
+    'ロングパス名をショートパス名にする宣言
     <DllImport("kernel32.dll", CharSet:=CharSet.Auto)>
     Private Function GetShortPathName(<MarshalAs(UnmanagedType.LPTStr)> ByVal path As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal shortPath As StringBuilder, ByVal shortPathLength As Integer) As Integer
     End Function
 
-    'Windows共有
+    'Iniファイル読み書き
     Public Class IniApi
         <DllImport("kernel32", CharSet:=CharSet.Auto, SetLastError:=True)>
         Public Shared Function GetPrivateProfileString(
@@ -855,7 +855,7 @@ Module mdlOptionCommon
     End Function
 
     Public Function F_WriteFile(ByRef OutFile As String, ByVal WriteText As String) As Boolean
-        'テキストファイルをわける
+        'テキストファイルに書き込む
 
         Try
             If F_ExistFile(OutFile, True) = False Then
@@ -2019,7 +2019,7 @@ PerlChecked:
 #End Region
 #Region "◇総合連携"
     Public Function F_GetStyleFile(ByVal DocFileName As String, ByVal StyleFileName As String) As Boolean
-        'ワードファイルからスタイルファイルを取得
+        'ドキュメントからスタイルファイルを取得
 
         If GetStyFromDocument(DocFileName, StyleFileName) = False Then
             Return False
@@ -2245,7 +2245,7 @@ PerlChecked:
 
             Select Case RunMode
                 Case 0
-                    '轆轤→プロジェクト名
+                    'XMLファイル→基本変換
                     Temp = """" & ProjectName & """" & " P1I " & """" & ProjectName & """" & " "
                     Temp = Temp & """" & XMLFileName & """" & " """ & ProjectName & "\" & ProjectName & ".ot1""" '出力ファイル
                     Call F_WriteFile(BatFileName, (Com1 & Temp))
